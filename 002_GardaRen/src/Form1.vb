@@ -327,7 +327,7 @@ Public Class Form1
     ''' key it returns an empty string.
     ''' </summary>
     Private Function Determine_OfficeVersion() As Object
-        Dim rvKey As String = "\Outlook.Application\CurVer"
+        Dim rvKey As String = "Outlook.Application\CurVer"
         Dim ReturnVersion As String = String.Empty
         Dim frk As Microsoft.Win32.RegistryKey = Nothing
         frk = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(rvKey, False)
