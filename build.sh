@@ -11,7 +11,7 @@ for s in stubs/*/build.sh; do [ -e "$s" ] && bash "$s"; done
 dotnet build CysaNex.sln
 [ "$1" = test ] || exit 0
 
-export MONO_IOMAP=all MONO_REGISTRY_PATH="$PWD/tests/.registry" LD_LIBRARY_PATH="$PWD/stubs/lib${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
+export MONO_IOMAP=all MONO_REGISTRY_PATH="$PWD/tests/.registry" LD_LIBRARY_PATH="$PWD/stubs/kernel32:$PWD/stubs/user32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
 passed=0; failed=0; rc=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do

@@ -528,12 +528,12 @@ Module CollaborationFormHandlers
                 Case 5, 8
                     ' EditedFormattedValue is read because the clicked cell's new state is not yet
                     ' committed to Value; for example, ticking row 5 in column 2 sets row 6 in
-                    ' column 2 to False.
-                    .grdGroupLocations.Rows(RowIndex + 1).Cells(ColumnIndex).Value = Not .grdGroupLocations.Rows(RowIndex).Cells(ColumnIndex).EditedFormattedValue
+                    ' column 2 to 0.
+                    .grdGroupLocations.Rows(RowIndex + 1).Cells(ColumnIndex).Value = If(.grdGroupLocations.Rows(RowIndex).Cells(ColumnIndex).EditedFormattedValue, 0, 1)
                 Case 6, 9
                     ' The same rule in reverse: ticking row 6 or row 9 unticks the row above it in
                     ' that column.
-                    .grdGroupLocations.Rows(RowIndex - 1).Cells(ColumnIndex).Value = Not .grdGroupLocations.Rows(RowIndex).Cells(ColumnIndex).EditedFormattedValue
+                    .grdGroupLocations.Rows(RowIndex - 1).Cells(ColumnIndex).Value = If(.grdGroupLocations.Rows(RowIndex).Cells(ColumnIndex).EditedFormattedValue, 0, 1)
                 Case 4, 7
                     ' Rows 4 and 7 are the tab rows whose checkboxes control the pairs below them.
                     EnableTabRows(RowIndex)

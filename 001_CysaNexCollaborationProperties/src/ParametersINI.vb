@@ -391,7 +391,7 @@ Module ParametersINI
 
             ' The API ends the text with a null character, and everything from there on is the
             ' padding left by Space$.
-            GetSettingStr = Left$(ReturnData, InStr(ReturnData, Chr$(0)) - 1)
+            GetSettingStr = Left$(ReturnData, InStr(ReturnData, Chr(0)) - 1)
 
         Catch ex2 As Exception
 

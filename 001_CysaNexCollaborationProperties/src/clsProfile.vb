@@ -12,6 +12,12 @@ Public Class clsProfile
     'Revision tracking markers
     Const clsProfile_marker As String = "^*|clsProfile.vb,$Revision: 7 $,$Date: 4/29/13 9:01p $|"
 
+    Friend Enum ProfileAction
+        Add = 0
+        Delete = 1
+        Update = 2
+    End Enum
+
     'Profile parameters
     Private _ProfilePrmtrName As String
     ''' <summary>

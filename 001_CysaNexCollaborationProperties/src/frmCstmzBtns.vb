@@ -70,6 +70,16 @@ Partial Public Class frmCstmzBtns
         onChkTHAdURL_Click(Me, 0)   'check the link box
 
     End Sub
+    Private Sub FinePrintCheckBox0_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FinePrintCheckBox0.CheckStateChanged
+
+        onChkFnPrnt_Click(0, Me)   'preview the fine print
+
+    End Sub
+    Private Sub FinePrintCheckBox1_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FinePrintCheckBox1.CheckStateChanged
+
+        onChkFnPrnt_Click(1, Me)   'preview the fine print
+
+    End Sub
     Private Sub chkTHAdUrl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkTHAdUrl1.Click
 
         onChkTHAdURL_Click(Me, 1)   'check the link box

@@ -102,11 +102,22 @@ Friend Class frmMain
         Call DeCryptPrmtrs()
         ' Make sure we aren't running the INI file from a pre-release version.
         Call UpdateNewVersion()
+        ' Pick the profile the setup preview edits, as the add-in does at start: the first saved
+        ' profile, or a template named after the user when there is none.
+        g_objProfiles = New clsProfileCollection
+        If g_objProfiles.ProfileCount = 0 Then
+            g_objCurrentProfile = g_objProfiles.getProfileTemplate
+            g_objCurrentProfile.ProfilePrmtrName = System.Environment.UserName
+            g_objCurrentProfile.Action = clsProfile.ProfileAction.Add
+        Else
+            g_objCurrentProfile = g_objProfiles.getProfileByIndex(0)
+            g_objCurrentProfile.Action = clsProfile.ProfileAction.Update
+        End If
 	
         ' Display the product information, logo, MSI logo, etc.
         On Error Resume Next
         ' Load the logo dynamically from the data folder
-        Me.pctLogo.Image = System.Drawing.Image.FromFile(g_DataFolder & "\" & GetPrmtr("RENRAVELLogo", ""))
+        Me.pctLogo.Image = System.Drawing.Image.FromFile(Replace(g_DataFolder & "\" & GetPrmtr("RENRAVELLogo", ""), "\", System.IO.Path.DirectorySeparatorChar))
         ' Because errors were ignored, a missing or unreadable logo file leaves the picture empty
         ' instead of stopping the load.
         On Error GoTo 0
@@ -122,7 +133,7 @@ Friend Class frmMain
 	    ' MSI Logo
 	    On Error Resume Next
         ' Load the logo dynamically from the data folder
-        Me.pctCSPLogo.Image = System.Drawing.Image.FromFile(g_DataFolder & "\" & GetPrmtr("Logo", ""))
+        Me.pctCSPLogo.Image = System.Drawing.Image.FromFile(Replace(g_DataFolder & "\" & GetPrmtr("Logo", ""), "\", System.IO.Path.DirectorySeparatorChar))
 	    On Error GoTo 0
 	    ' pctCSPLogo auto-sizes to its image, so the labels and containers are placed from its
 	    ' actual size. A 90x55 logo puts the labels at 4+90+2 = 96, makes the panel 61 high and

@@ -65,13 +65,13 @@ Friend Class frmStUp
         g_Cancel = False
         ' When the welcome text is showing there is no setup step to run, so OK only dismisses.
         If lblWlcm.Visible Then
-            Me.Hide()
+            Me.DialogResult = DialogResult.OK
         Else
             ' The setup step runs first and HideForm is checked afterwards, so a HideForm value
             ' set during the step decides this click.
             ON_frmStUp_btnOK_Click(Me)
             If Me.HideForm Then
-                Me.Hide()
+                Me.DialogResult = DialogResult.OK
             Else
                 ' The dialog stays up for another try, with focus off the buttons as in Activated.
                 Panel1.Focus()
@@ -94,7 +94,7 @@ Friend Class frmStUp
 #End If
         ' Only user closes, such as the title-bar X or Alt+F4, count as cancel; closes from code
         ' leave g_Cancel as it was.
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing AndAlso DialogResult <> DialogResult.OK Then
             g_Cancel = True
         End If
     End Sub

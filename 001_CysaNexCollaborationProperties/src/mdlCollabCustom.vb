@@ -499,7 +499,16 @@ Module mdlCollabCustom
                     SetPrmtr("DsplyLogoCRC", strWork)
                 End With
             Case "frmCstmzMsg"
+                With ofrmCstmzMsg
+                    SetPrmtr("Message", Trim(.txtMsgURL.Text))
+                    SetPrmtr("MessageLink", Trim(.txtMsgHprlnk.Text))
+                    SetPrmtr("AltMsgTxt", Trim(.txtMsgTxt.Text))
+                End With
             Case "frmCstmzUrl"
+                With ofrmCstmzUrl
+                    SetPrmtr("Use Cookies", CStr(.chkCookie.CheckState))
+                    SetPrmtr("CstmztnFlNm", Trim(.txtCkURL.Text))
+                End With
             Case "frmCstmzST"
                 ' Language is stored as the combo box SelectedIndex, so the saved value depends on
                 ' the item order in cmbLngge. With nothing selected it is "-1".
@@ -532,6 +541,18 @@ Module mdlCollabCustom
 
         Return blnStUpReturnVal
     End Function
+
+    ''' <summary>Custom processing of the setup form's results.</summary>
+    ''' <param name="ths_frmStUp">A reference to the frmStUp form object.</param>
+    ''' <returns>**True** implies that the results may be saved. </returns>
+    Function CSPCstmStUpRslt(ByVal ths_frmStUp As frmStUp) As Boolean
+        ' Always returns True.
+        Return True
+    End Function
+
+    ''' <summary>The add-in refreshes its ribbon groups here; this program has no ribbon.</summary>
+    Friend Sub ResetGroups()
+    End Sub
 
     ''' <summary>Populate the group locations grid on the form.</summary>
     '''
@@ -643,12 +664,6 @@ Module mdlCollabCustom
         Standard = 0
         Profile = 1
         UserChoice = 2
-    End Enum
-
-    Friend Enum ProfileAction
-        Add = 0
-        Delete = 1
-        Update = 2
     End Enum
 
     ''' <summary>

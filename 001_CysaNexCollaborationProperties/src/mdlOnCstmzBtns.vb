@@ -182,7 +182,7 @@ Module mdlOnCstmzBtns
                     .optStyleStndrd.Checked = True
                 End If
 
-                ofrmCstmzBtns.Width = 775
+                ofrmCstmzBtns.Width = 775 * ofrmCstmzBtns.CurrentAutoScaleDimensions.Width / 6
                 .txtCptn.Text = ParametersINI.CBButtonArray(0, g_Btn)
                 .txtTltp.Text = ParametersINI.CBButtonArray(1, g_Btn)
                 ' Row 12 is a group bit mask: bit 1 for group 1, bit 2 for group 2, bit 4 for

@@ -429,7 +429,7 @@ Public Class Connect : Implements IDTExtensibility2
 
             'modify path to handle image directory
 
-            Bmp = New System.Drawing.Bitmap(sFilename)
+            Bmp = New System.Drawing.Bitmap(Replace(sFilename, "\", System.IO.Path.DirectorySeparatorChar))
 
         Catch e As Exception
             MsgBoxMsg("Message ID 0026; Error loading image " & sFilename & Environment.NewLine & e.ToString, 16)
@@ -629,7 +629,7 @@ Public Class Connect : Implements IDTExtensibility2
 
     Public Sub Cnfgrtn_OnClick(ByVal Btn As Office.IRibbonControl)
         Dim sPath As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
-        sPath = Replace(sPath, "file:\", "")
+        sPath = Replace(Replace(sPath, "file:\", ""), "file:", "")
         Dim val As Long = Shell("""" & sPath & "\RENRAVELCollab2010Page.exe""", AppWinStyle.NormalFocus)
 
         'Click on the Config Button; after last form submission it inspector loses focus. ActiveInspector = nothing
@@ -653,6 +653,20 @@ Public Class Connect : Implements IDTExtensibility2
     ''' </summary>
     Private Sub m_olInspector_Close() Handles m_olInspector.Close
         ReleaseComObject(m_olInspector)
+    End Sub
+
+    ''' <summary>
+    ''' A new item window becomes the inspector HndlBtnClck edits through. Below Outlook 12 it also
+    ''' gets the add-in's command bar, the Word editor's for a Word mail, as the explorer does in
+    ''' InitHandler.
+    ''' </summary>
+    Private Sub m_colInspectors_NewInspector(ByVal Inspector As Outlook.Inspector) Handles m_colInspectors.NewInspector
+        GlobalDeclarations.m_olInspector = Inspector
+        If g_OLVrsn < 12 AndAlso Inspector.IsWordMail Then
+            AddCmdBr(Inspector.WordEditor.CommandBars, g_WECmdBrNm, getReference(Inspector), 0, OlObjectClass.olMail)
+        ElseIf g_OLVrsn < 12 Then
+            AddCmdBr(Inspector.CommandBars, g_OECmdBrNm, getReference(Inspector), 0, If(TypeOf Inspector.CurrentItem Is MailItem, OlObjectClass.olMail, OlObjectClass.olAppointment))
+        End If
     End Sub
 
 #End Region

@@ -290,7 +290,7 @@ Module ModOL2003
             StrtHTML1 = CBButtonArray(2, BtnIndx)
         End If
         If CBButtonArray(8, BtnIndx) = "1" Then
-            StrtHTML2 = CBButtonArray(7, BtnIndx) & " <A href='" & CBButtonArray(4, BtnIndx) & "'>" & CBButtonArray(10, BtnIndx) & "</A> " & CBButtonArray(11, BtnIndx)
+            StrtHTML2 = CBButtonArray(7, BtnIndx) & " <A href='" & CBButtonArray(9, BtnIndx) & "'>" & CBButtonArray(10, BtnIndx) & "</A> " & CBButtonArray(11, BtnIndx)
         Else
             StrtHTML2 = CBButtonArray(7, BtnIndx)
         End If
@@ -300,7 +300,7 @@ Module ModOL2003
         StrtHTML2 = RplcVrbls(StrtHTML2, "HTML")
 
         'Check Font Face Settings
-        If NumericOnly(CBButtonArray(15, BtnIndx)) = 1 Then StrtHTML1 = "<FONT SIZE=1 FACE=Times New Roman>" & StrtHTML1 & "</FONT>"
+        If NumericOnly(CBButtonArray(15, BtnIndx)) = 1 Then StrtHTML1 = "<FONT SIZE=1 FACE='Times New Roman'>" & StrtHTML1 & "</FONT>"
         If NumericOnly(CBButtonArray(17, BtnIndx)) = 1 Then StrtHTML2 = "<FONT SIZE=1 FACE='Times New Roman'>" & StrtHTML2 & "</FONT>"
 
 
@@ -492,6 +492,7 @@ Module ModOL2003
             ThsApntmnt = DirectCast(ThsInspctr.CurrentItem, Outlk.AppointmentItem)
             If ThsApntmnt.UserProperties("Indx") Is Nothing Then
                 getReference = GetApntmntIndx(ThsApntmnt)
+                ThsApntmnt.UserProperties.Add("Indx", Outlk.OlUserPropertyType.olText, False).Value = getReference
             Else
                 getReference = CInt(ThsApntmnt.UserProperties("Indx").Value)
             End If
@@ -503,6 +504,7 @@ Module ModOL2003
             ThsMail = DirectCast(ThsInspctr.CurrentItem, Outlk.MailItem)
             If ThsMail.UserProperties("Indx") Is Nothing Then
                 getReference = GetMailIndx(ThsMail)
+                ThsMail.UserProperties.Add("Indx", Outlk.OlUserPropertyType.olText, False).Value = getReference
             Else
                 getReference = CInt(ThsMail.UserProperties("Indx").Value)
             End If

@@ -274,18 +274,18 @@ Public Class clsProfiles
             ' Each property is requested from GetPrmtr under its own parameter key. Only the name,
             ' CSPPrmtr0 to CSPPrmtr9, CSPLst0 and CSPLst1 are set.
             GetPrmtr("PrflNmPrmtr", .ProfilePrmtrName)
-            GetPrmtr("CSPPrmtr0", .CSPPrmtr0)
-            GetPrmtr("CSPPrmtr1", .CSPPrmtr1)
-            GetPrmtr("CSPPrmtr2", .CSPPrmtr2)
-            GetPrmtr("CSPPrmtr3", .CSPPrmtr3)
-            GetPrmtr("CSPPrmtr4", .CSPPrmtr4)
-            GetPrmtr("CSPPrmtr5", .CSPPrmtr5)
-            GetPrmtr("CSPPrmtr6", .CSPPrmtr6)
-            GetPrmtr("CSPPrmtr7", .CSPPrmtr7)
-            GetPrmtr("CSPPrmtr8", .CSPPrmtr8)
-            GetPrmtr("CSPPrmtr9", .CSPPrmtr9)
-            GetPrmtr("CSPLst0", .CSPLst0)
-            GetPrmtr("CSPLst1", .CSPLst1)
+            GetPrmtr("CSPPrmtr0", .CspParameter0)
+            GetPrmtr("CSPPrmtr1", .CspParameter1)
+            GetPrmtr("CSPPrmtr2", .CspParameter2)
+            GetPrmtr("CSPPrmtr3", .CspParameter3)
+            GetPrmtr("CSPPrmtr4", .CspParameter4)
+            GetPrmtr("CSPPrmtr5", .CspParameter5)
+            GetPrmtr("CSPPrmtr6", .CspParameter6)
+            GetPrmtr("CSPPrmtr7", .CspParameter7)
+            GetPrmtr("CSPPrmtr8", .CspParameter8)
+            GetPrmtr("CSPPrmtr9", .CspParameter9)
+            GetPrmtr("CSPLst0", .CspList0)
+            GetPrmtr("CSPLst1", .CspList1)
         End With
     End Function
 End Class

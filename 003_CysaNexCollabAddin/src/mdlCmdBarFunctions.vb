@@ -143,7 +143,7 @@ Module mdlCmdBarFunctions
                     ' Each bar stays hidden while g_ShowProfileBtn is set. ResetCmdBarBtns flips
                     ' this later by looking the bars up by the same suffixed names.
                     oCmbBr.Visible = Not g_ShowProfileBtn
-                    GetPrmtr("Goup 1 Label", MyCpton)
+                    GetPrmtr("Group 1 Label", MyCpton)
                     AddCstmBrExpl(oCmbBr, "RENRAVELCollabCntrlEml", MyCpton, "These buttons open an Email", Outlook.OlObjectClass.olMail, _
                         1, oBtn100, 100)
                 End If

@@ -45,7 +45,7 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's close event for item 0.
     ''' </summary>
-    Friend Sub m_olAppointmentItem0_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem0_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem0.Close
         ' HndlApntmntCls runs with the slot number before the field is cleared, so slot 0 still
         ' holds the closing item while it runs. Cancel is not passed on, so nothing in this
         ' handler can stop the close.
@@ -59,7 +59,7 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 0.
     ''' </summary>
-    Friend Sub m_olAppointmentItem0_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem0_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem0.Send
         ' Cancel goes to HndlApntmntSnd together with the slot number. The slot is cleared only on
         ' close, not on send, so the item stays in its slot after a send until its Close handler
         ' runs.
@@ -69,7 +69,7 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's close event for item 1.
     ''' </summary>
-    Friend Sub m_olAppointmentItem1_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem1_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem1.Close
         HndlApntmntCls(1)
         ' Example: slots 0 and 1 are taken and slot 1 closes. This line frees slot 1 while slot 0
         ' stays held, so the next GetApntmntIndx call returns 1.
@@ -79,14 +79,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 1.
     ''' </summary>
-    Friend Sub m_olAppointmentItem1_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem1_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem1.Send
         HndlApntmntSnd(1, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 2.
     ''' </summary>
-    Friend Sub m_olAppointmentItem2_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem2_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem2.Close
         HndlApntmntCls(2)
         m_olAppointmentItem2 = Nothing
     End Sub
@@ -94,14 +94,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 2.
     ''' </summary>
-    Friend Sub m_olAppointmentItem2_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem2_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem2.Send
         HndlApntmntSnd(2, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 3.
     ''' </summary>
-    Friend Sub m_olAppointmentItem3_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem3_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem3.Close
         HndlApntmntCls(3)
         m_olAppointmentItem3 = Nothing
     End Sub
@@ -109,14 +109,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 3.
     ''' </summary>
-    Friend Sub m_olAppointmentItem3_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem3_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem3.Send
         HndlApntmntSnd(3, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 4.
     ''' </summary>
-    Friend Sub m_olAppointmentItem4_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem4_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem4.Close
         HndlApntmntCls(4)
         m_olAppointmentItem4 = Nothing
     End Sub
@@ -124,14 +124,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 4.
     ''' </summary>
-    Friend Sub m_olAppointmentItem4_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem4_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem4.Send
         HndlApntmntSnd(4, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 5.
     ''' </summary>
-    Friend Sub m_olAppointmentItem5_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem5_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem5.Close
         HndlApntmntCls(5)
         ' Once slot 5 is cleared, a later appointment lands here only if slots 0 to 4 are all
         ' still taken at that moment.
@@ -141,14 +141,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 5.
     ''' </summary>
-    Friend Sub m_olAppointmentItem5_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem5_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem5.Send
         HndlApntmntSnd(5, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 6.
     ''' </summary>
-    Friend Sub m_olAppointmentItem6_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem6_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem6.Close
         HndlApntmntCls(6)
         m_olAppointmentItem6 = Nothing
     End Sub
@@ -156,14 +156,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 6.
     ''' </summary>
-    Friend Sub m_olAppointmentItem6_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem6_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem6.Send
         HndlApntmntSnd(6, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 7.
     ''' </summary>
-    Friend Sub m_olAppointmentItem7_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem7_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem7.Close
         HndlApntmntCls(7)
         ' At the time an appointment was stored here, slots 0 to 6 were all taken, because
         ' GetApntmntIndx always tries lower slots first.
@@ -173,14 +173,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 7.
     ''' </summary>
-    Friend Sub m_olAppointmentItem7_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem7_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem7.Send
         HndlApntmntSnd(7, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 8.
     ''' </summary>
-    Friend Sub m_olAppointmentItem8_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem8_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem8.Close
         HndlApntmntCls(8)
         m_olAppointmentItem8 = Nothing
     End Sub
@@ -188,14 +188,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 8.
     ''' </summary>
-    Friend Sub m_olAppointmentItem8_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem8_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem8.Send
         HndlApntmntSnd(8, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 9.
     ''' </summary>
-    Friend Sub m_olAppointmentItem9_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem9_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem9.Close
         HndlApntmntCls(9)
         ' Freeing slot 9 leaves slots 10 to 14 as they are. Slots are never moved or compacted
         ' when one of them becomes free.
@@ -205,14 +205,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 9.
     ''' </summary>
-    Friend Sub m_olAppointmentItem9_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem9_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem9.Send
         HndlApntmntSnd(9, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 10.
     ''' </summary>
-    Friend Sub m_olAppointmentItem10_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem10_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem10.Close
         HndlApntmntCls(10)
         m_olAppointmentItem10 = Nothing
     End Sub
@@ -220,14 +220,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 10.
     ''' </summary>
-    Friend Sub m_olAppointmentItem10_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem10_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem10.Send
         HndlApntmntSnd(10, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 11.
     ''' </summary>
-    Friend Sub m_olAppointmentItem11_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem11_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem11.Close
         HndlApntmntCls(11)
         m_olAppointmentItem11 = Nothing
     End Sub
@@ -235,14 +235,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 11.
     ''' </summary>
-    Friend Sub m_olAppointmentItem11_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem11_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem11.Send
         HndlApntmntSnd(11, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 12.
     ''' </summary>
-    Friend Sub m_olAppointmentItem12_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem12_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem12.Close
         HndlApntmntCls(12)
         m_olAppointmentItem12 = Nothing
     End Sub
@@ -250,14 +250,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 12.
     ''' </summary>
-    Friend Sub m_olAppointmentItem12_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem12_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem12.Send
         HndlApntmntSnd(12, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 13.
     ''' </summary>
-    Friend Sub m_olAppointmentItem13_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem13_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem13.Close
         HndlApntmntCls(13)
         m_olAppointmentItem13 = Nothing
     End Sub
@@ -265,14 +265,14 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 13.
     ''' </summary>
-    Friend Sub m_olAppointmentItem13_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem13_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem13.Send
         HndlApntmntSnd(13, Cancel)
     End Sub
 
     '''<summary>
     ''' Handle an appointment item's close event for item 14.
     ''' </summary>
-    Friend Sub m_olAppointmentItem14_Close(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem14_Close(ByRef Cancel As Boolean) Handles m_olAppointmentItem14.Close
         HndlApntmntCls(14)
         ' Clearing slot 14 makes the last slot free again, and it is the slot GetApntmntIndx tries
         ' last.
@@ -282,7 +282,7 @@ Module modAppointmentItems
     '''<summary>
     ''' Handle an appointment item's send event for item 14.
     ''' </summary>
-    Friend Sub m_olAppointmentItem14_Send(ByRef Cancel As Boolean)
+    Friend Sub m_olAppointmentItem14_Send(ByRef Cancel As Boolean) Handles m_olAppointmentItem14.Send
         ' Slot numbers stop at 14, so HndlApntmntSnd never receives a number above 14 from this
         ' module.
         HndlApntmntSnd(14, Cancel)

@@ -88,9 +88,9 @@ Module modCstmPrmtrs
             Case "Word Command Bar Name"
                 PrmtrAbrvtn = "WECmdBrNm"
             Case "Ribbon Tab Label"
-                PrmtrAbrvtn = "TbLbl"
+                PrmtrAbrvtn = "CstmTbLbl"
             Case "Ribbon Group Label"
-                PrmtrAbrvtn = "GrpLbl"
+                PrmtrAbrvtn = "CstmGrpLbl"
             Case "Option Tab Label"
                 PrmtrAbrvtn = "OptnCptn"
             Case "WS Host URL"
@@ -460,7 +460,7 @@ Module modCstmPrmtrs
         Dim objCy As CBase64
         Dim bytDcd() As Byte
         Dim objCrC As CRC32
-        Dim lngWork As Integer
+        Dim lngWork As Long
         Dim strCRCString As String
         Dim strIPWork As String = ""
 
@@ -523,17 +523,18 @@ Module modCstmPrmtrs
                 Dim fsd As New System.IO.FileStream( _
                     strFileName, _
                     System.IO.FileMode.Create, _
-                    System.IO.FileAccess.Write)
+                    System.IO.FileAccess.ReadWrite)
                 ' FileMode.Create replaces any existing file with the same name.
                 Dim bwr As New System.IO.BinaryWriter(fsd)
                 bwr.Write(bytDcd)
                 'Generate CRC
                 objCrC = New CRC32
-                ' The checksum is computed from the same open stream after the decoded bytes have
-                ' been written to it.
+                ' The checksum is computed over the decoded bytes just written, read back from the
+                ' start of the same open stream.
+                fsd.Position = 0
                 lngWork = objCrC.GetCrc32(fsd)
-                ' Hex gives up to 8 hexadecimal digits for an Integer, and Right keeps at most the
-                ' last 8. For example, -1 becomes "FFFFFFFF" and 255 becomes "FF".
+                ' Hex gives up to 8 hexadecimal digits for the 32-bit CRC, and Right keeps at most
+                ' the last 8. For example, &HFFFFFFFF becomes "FFFFFFFF" and 255 becomes "FF".
                 strCRCString = Right(Hex(lngWork), 8)
                 'Update CRC in Parameters
                 SetPrmtr("DsplyLogoCRC", strCRCString)

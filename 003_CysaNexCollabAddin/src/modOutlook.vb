@@ -546,9 +546,10 @@ Partial Module modOutlook
                             ' For schedule buttons, the location recorded becomes the schedule's
                             ' own location rather than row 19.
                             DoSchdl(MyEmail_f, InstncID, Action, True, BtnIndx)
-                            If g_objSchdl IsNot Nothing Then strDefaultLoc = g_objSchdl.Lctn
+                            If g_objSchdl IsNot Nothing Then strDefaultLoc = g_objSchdl.Lctn : AddProperty("Sched")
                         Case 2
                             DoWD(InstncID, Action, True, BtnIndx)
+                            If g_objWD IsNot Nothing Then AddProperty("WD")
                     End Select
                     ' Unlike the appointment path, placeholders here are filled even when
                     ' g_LineChanges is 0.
@@ -610,10 +611,10 @@ Partial Module modOutlook
                             End If
                         ElseIf g_LineChanges = 3 Then
                             If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then
-                                g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsLoc, strDefaultLoc)
+                                g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsLoc, "")
                                 strChngsLoc = ""
                             ElseIf CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 1 Then
-                                g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsSubj, strDefaultLoc)
+                                g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsSubj, "")
                                 strChngsSubj = ""
                             End If
                         End If
@@ -629,7 +630,7 @@ Partial Module modOutlook
         ReleaseComObject(MyUserProperties)
 
     End Sub
-    Public Sub HndlMlSnd(ByVal ThisMailItem As MailItem, ByVal Indx As Integer, ByVal Cancel As Boolean)
+    Public Sub HndlMlSnd(ByVal ThisMailItem As MailItem, ByVal Indx As Integer, ByRef Cancel As Boolean)
         'handles tasks that are to be performed before the mail item is sent
         Dim ThisDoc As Document
         Dim ItemChngd As Boolean

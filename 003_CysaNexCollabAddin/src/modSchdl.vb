@@ -209,7 +209,7 @@ Friend Module modSchdl
     ''' Builds the meeting from g_objSchdl, which onSchdlcmdOKClick must already have filled; the
     ''' location comes from g_LctnStrng at Indx, not from g_objSchdl.Lctn.
     ''' </summary>
-    Public Sub AtchClndrFl(ByVal ThisMailItem As Outlook.MailItem, ByVal Indx As Integer, ByVal Cancel As Boolean)
+    Public Sub AtchClndrFl(ByVal ThisMailItem As Outlook.MailItem, ByVal Indx As Integer, ByRef Cancel As Boolean)
         Dim oApt As AppointmentItem
         Dim oAttach As Attachment
         Dim fname As String

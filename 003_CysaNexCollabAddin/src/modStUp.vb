@@ -44,7 +44,7 @@ Module modStUp
             With frmStUp
                 ' allow for custom images
                 .imgLgo.Image = System.Drawing.Image.FromFile( _
-                    ParametersINI.g_DataFolder & "\ca499x58.bmp")
+                    Replace(ParametersINI.g_DataFolder & "\ca499x58.bmp", "\", System.IO.Path.DirectorySeparatorChar))
                 .lblInstrctns.Visible = False
                 .lblWlcm.Text = WlcmTxt
                 .lblWlcm.Visible = True
@@ -356,7 +356,7 @@ Module modStUp
                 ' allow for custom images. note this hack is required because the designer does not persist
                 ' the image sized greater than the picture box size
                 ' This hack assumes using the standard CS image in the property sheet
-                .imgLgo.Image = System.Drawing.Image.FromFile(Prpty)
+                .imgLgo.Image = System.Drawing.Image.FromFile(Replace(Prpty, "\", System.IO.Path.DirectorySeparatorChar))
                 .imgLgo.Visible = True
                 ' A left padding equal to the spare width draws the image against the picture
                 ' box's right edge. For example, a 600-wide box holding a 450-wide image gets 150
@@ -439,7 +439,7 @@ Module modStUp
                     g_objCurrentProfile.ProfilePrmtrName = OLUsrNmTxbPrflSts
                     ' A new profile is added once and then switched to Edit, so later saves of
                     ' this profile go through updateProfile.
-                    If g_objCurrentProfile.Action = eAction.Create Then
+                    If g_objCurrentProfile.Action = clsProfile.ProfileAction.Add Then
                         ' this should be the first save for the profile
                         If g_objProfiles.addProfile(g_objCurrentProfile, True) = False Then
                             ' Only a failed addProfile clears ProfileSaved in this branch. The
@@ -447,7 +447,7 @@ Module modStUp
                             ProfileSaved = False
                         Else
                             ' set the profile to existing so column widths are saved.
-                            g_objCurrentProfile.Action = eAction.Edit
+                            g_objCurrentProfile.Action = clsProfile.ProfileAction.Update
                         End If
 
                     Else

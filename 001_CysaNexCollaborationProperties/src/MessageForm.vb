@@ -1,0 +1,27 @@
+Option Strict Off
+Option Explicit On
+''' <summary>
+''' Message link dialog: the message, its hyperlink and the alternate message text. Loading and OK are passed to the
+''' handler routines.
+''' </summary>
+Friend Class MessageForm
+    Inherits System.Windows.Forms.Form
+
+    Private Sub MessageForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        onMsgForm_Load()
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
+        ' The form closes only when the confirm routine returns True.
+        If onMsgOK_Click() Then Close()
+    End Sub
+
+    Private Sub cmdCncl_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCncl.Click
+        Close()
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+End Class
