@@ -71,15 +71,19 @@ Partial Module modOutlook
             Next
         Else
             'a line gets its bookmark once; later clicks write into the same bookmark
-            If NumericOnly(ParametersINI.CBButtonArray(14, BtnIndx)) = 0 Then BkMrkNm = "H" Else BkMrkNm = "L"
             CreateButtonBookMarks(sBtnIndx, MyWordDoc, _
-                Trim(ThisL1) <> "" AndAlso Not MyWordDoc.Bookmarks.Exists("Btn" & sBtnIndx & "L1" & BkMrkNm), _
-                Trim(ThisL2) <> "" AndAlso Not MyWordDoc.Bookmarks.Exists("Btn" & sBtnIndx & "L2" & BkMrkNm))
+                Trim(ThisL1) <> "" AndAlso Not MyWordDoc.Bookmarks.Exists("Btn" & sBtnIndx & "L1" & LnPos(BtnIndx, 14)), _
+                Trim(ThisL2) <> "" AndAlso Not MyWordDoc.Bookmarks.Exists("Btn" & sBtnIndx & "L2" & LnPos(BtnIndx, 16)))
             If Trim(ThisL1) <> "" Then AddLineTxt(BtnIndx, "L1", MyBodyFormat, MyWordDoc)
             If Trim(ThisL2) <> "" Then AddLineTxt(BtnIndx, "L2", MyBodyFormat, MyWordDoc)
         End If
         MyRng = Nothing
     End Sub
+
+    ''' <summary>The bookmark suffix of a button line: H when its position row is 0, else L.</summary>
+    Private Function LnPos(ByVal BtnIndx As Integer, ByVal Row As Integer) As String
+        If NumericOnly(ParametersINI.CBButtonArray(Row, BtnIndx)) = 0 Then Return "H" Else Return "L"
+    End Function
 
     ''' <summary>
     ''' Puts a picture at Pos with a hyperlink to ThisLnk, or for a plain text body (or a missing

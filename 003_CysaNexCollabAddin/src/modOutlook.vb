@@ -834,15 +834,16 @@ L0:     ReleaseComObject(ThisDoc)
         g_StaticBdy = ""
     End Sub
     ''' <summary>
-    ''' Builds the bookmark name from the button index, the line and the row 14 flag; for example,
-    ''' button 3 on line L1 with flag 0 gives "Btn3L1H". It then passes that line's text rows and
+    ''' Builds the bookmark name from the button index, the line and its position flag (row 14 for
+    ''' L1, row 16 for L2, as AddBkMrkLine reads them); for example, button 3 on line L1 with flag 0
+    ''' gives "Btn3L1H". It then passes that line's text rows and
     ''' extra row to AddBtnTxtToWrdBody: rows 2 to 6 and 15 for L1, rows 7 to 11 and 17 otherwise.
     ''' </summary>
     Private Sub AddLineTxt(ByVal BtnIndx As Integer, ByVal LineNumber As String, ByVal MyBodyFormat As Integer, ByVal MyWordDoc As Document)
         'adds the text for a single button line to the email.
         Dim bkMrkNm As String, sDispImgFlag As Integer, strIndx As String
         strIndx = BtnIndx.ToString
-        sDispImgFlag = ParametersINI.CBButtonArray(14, BtnIndx)
+        sDispImgFlag = ParametersINI.CBButtonArray(If(LineNumber = "L1", 14, 16), BtnIndx)
         If sDispImgFlag = 0 Then
             bkMrkNm = "Btn" + strIndx + LineNumber + "H"
         Else

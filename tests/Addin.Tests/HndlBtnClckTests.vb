@@ -56,6 +56,20 @@ Public Class HndlBtnClckTests
         Assert.Equal(1, CountOf(oMail.HTMLBody, strAnchr))
     End Sub
 
+    <Fact>
+    Public Sub Line2GoesWhereItsOwnPositionRowSays()
+        Const intBtn As Integer = 0
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L1_PSTN, intBtn) = "0"
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L2_PSTN, intBtn) = "1"
+        m_oApp = New Outlook.Application("14.0.0.7000")
+        Dim oMail As Outlook.MailItem = CType(m_oApp.CreateItem(Outlook.OlItemType.olMailItem), Outlook.MailItem)
+        oMail.Display()
+
+        HndlBtnClck(intBtn, 1, "")
+        Assert.Contains(ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L1_TXT_BFR, intBtn), oMail.Body)
+        Assert.Contains(RplcVrbls(ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L2_TXT_BFR, intBtn), "Text"), oMail.Body)
+    End Sub
+
     Private Shared Function CountOf(ByVal strIn As String, ByVal strWhat As String) As Integer
         Return (strIn.Length - strIn.Replace(strWhat, "").Length) \ strWhat.Length
     End Function
