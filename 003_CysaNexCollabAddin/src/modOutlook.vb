@@ -1050,7 +1050,7 @@ L0:     ReleaseComObject(ThisDoc)
         itmFlNm = itmFlNm + "\" + RibbonFile + ".xml"
         If My.Computer.FileSystem.FileExists(itmFlNm) Then
             ThsRbn = My.Computer.FileSystem.ReadAllText(itmFlNm)
-            strTabNm = InStr(ThsRbn, "<tabs>", CompareMethod.Text) + 6
+            strTabNm = InStr(ThsRbn, "<tabs>", CompareMethod.Text) + 5
             ThsRbn = ThsRbn.Substring(strTabNm)
             strEndTb = InStr(ThsRbn, "</tabs>", CompareMethod.Text) - 1
             ThsRbn = ThsRbn.Substring(0, strEndTb)

@@ -313,7 +313,7 @@ Namespace Microsoft.Office.Interop.Outlook
         End Sub
 
         Private Shared Function Esc(ByVal Txt As String) As String
-            Return Txt.Replace("\", "\\").Replace(";", "\;").Replace(",", "\,").Replace(vbCrLf, "\n").Replace(vbLf, "\n").Replace(vbCr, "\n")
+            Return If(Txt, "").Replace("\", "\\").Replace(";", "\;").Replace(",", "\,").Replace(vbCrLf, "\n").Replace(vbLf, "\n").Replace(vbCr, "\n")
         End Function
     End Class
 
