@@ -6,34 +6,20 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 ''' <summary>
 ''' The add-in's joins and slips of issue 7, driven as Outlook drives them: ribbon clicks through
 ''' Connect.RbnBtnClck, item Send/Close and inspector command-bar clicks raised on the Outlook
-''' stand-in. Settings are a copy of the shipped "Collaboration Addin" folder, as HndlBtnClckTests
-''' reads them. A timer answers the modal dialogs: each frmSchdl shown gets the next click of
-''' qClcks, and each message box is noted in lstMsgs and closed.
+''' stand-in. Settings are a copy of the shipped "Collaboration Addin" folder (ShippedSettings).
+''' A timer answers the modal dialogs: each frmSchdl shown gets the next click of qClcks, and each
+''' message box is noted in lstMsgs and closed.
 ''' </summary>
 Public Class AddinSlipsTests
     Implements IDisposable
 
-    Private ReadOnly strDir As String = Path.Combine(Path.GetTempPath(), "AddinTests" & Guid.NewGuid.ToString("N"))
     Private ReadOnly qClcks As New Queue(Of String)
     Private ReadOnly lstMsgs As New List(Of String)
     Private WithEvents tmrDlg As New System.Windows.Forms.Timer With {.Interval = 100}
     Private ReadOnly oCnnct As New Connect
 
     Public Sub New()
-        Dim strShppd As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Collaboration Addin")
-        Directory.CreateDirectory(strDir)
-        For Each strFl As String In Directory.GetFiles(strShppd)
-            File.Copy(strFl, Path.Combine(strDir, Path.GetFileName(strFl)))
-        Next
-        ParametersINI.g_DataFolder = strDir
-        ParametersINI.g_IniFileName = strDir & "\JCSOAdIn.ini"
-        Assert.True(ParametersINI.ReadData())
-        Parameters.DeCryptButtons()
-        Parameters.DeCryptPrmtrs()
-        Assert.True(AreLogosValid())
-        g_OLVrsn = 14
-        g_objProfiles = New clsProfileCollection
-        g_objCurrentProfile = g_objProfiles.getProfileTemplate
+        LoadShippedSettings()
         m_OutAddin = New OutAddin
         g_objSchdl = Nothing
         tmrDlg.Start()

@@ -4,27 +4,12 @@ Imports Word = Microsoft.Office.Interop.Word
 ''' <summary>
 ''' The add-in's button click (modOutlook.HndlBtnClck) on a mail of the Outlook stand-in, whose
 ''' inspector edits through a Word document as Outlook 2010 does. Settings are a copy of the shipped
-''' "Collaboration Addin" folder, read and decrypted the way OutAddin.InitHandler reads them.
+''' "Collaboration Addin" folder (ShippedSettings).
 ''' </summary>
 Public Class HndlBtnClckTests
 
-    Private ReadOnly strDir As String = Path.Combine(Path.GetTempPath(), "AddinTests" & Guid.NewGuid.ToString("N"))
-
     Public Sub New()
-        Dim strShppd As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Collaboration Addin")
-        Directory.CreateDirectory(strDir)
-        For Each strFl As String In Directory.GetFiles(strShppd)
-            File.Copy(strFl, Path.Combine(strDir, Path.GetFileName(strFl)))
-        Next
-        ParametersINI.g_DataFolder = strDir
-        ParametersINI.g_IniFileName = strDir & "\JCSOAdIn.ini"
-        Assert.True(ParametersINI.ReadData())
-        Parameters.DeCryptButtons()
-        Parameters.DeCryptPrmtrs()
-        Assert.True(AreLogosValid())
-        g_OLVrsn = 14
-        g_objProfiles = New clsProfileCollection
-        g_objCurrentProfile = g_objProfiles.getProfileTemplate
+        LoadShippedSettings()
     End Sub
 
     <Fact>
