@@ -53,9 +53,9 @@ static int SameNm(const char *s, const char *e, const char *pszNm)
     return (size_t)(e - s) == n && strncasecmp(s, pszNm, n) == 0;
 }
 
-/* Finds a line of the file: the section header when pszKey is NULL, else the key line in
-   that section. Returns the line start, sets *ppEnd to the line end (before CR/LF), and
-   *ppScnEnd to the end of the section's last non-blank line. */
+/* Finds the key's line in the section. Returns the line start, sets *ppEnd to the line end
+   (before CR/LF), and *ppScnEnd to the end of the section's last non-blank line (NULL when
+   there is no such section). */
 static const char *FndLn(const char *pszTxt, const char *pszScn, const char *pszKey,
                          const char **ppEnd, const char **ppScnEnd)
 {
@@ -72,14 +72,11 @@ static const char *FndLn(const char *pszTxt, const char *pszScn, const char *psz
             if (bInScn) return NULL;
             Trim(&ns, &ne);
             bInScn = SameNm(ns, ne, pszScn);
-            if (bInScn) {
-                *ppScnEnd = pEnd;
-                if (!pszKey) { *ppEnd = pEnd; return pLn; }
-            }
+            if (bInScn) *ppScnEnd = pEnd;
         } else if (bInScn && s < e) {
             const char *q = memchr(s, '=', e - s);
             *ppScnEnd = pEnd;
-            if (q && pszKey) {
+            if (q) {
                 const char *ke = q;
                 Trim(&s, &ke);
                 if (SameNm(s, ke, pszKey)) { *ppEnd = pEnd; return pLn; }
