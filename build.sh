@@ -14,7 +14,7 @@ dotnet build CysaNex.sln
 export MONO_IOMAP=all MONO_REGISTRY_PATH="$PWD/tests/.registry" LD_LIBRARY_PATH="$PWD/stubs/kernel32:$PWD/stubs/user32${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
 passed=0; failed=0; rc=0
-for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
+for dll in tests/*/bin/Debug/net48/*.Tests.dll tests/*/bin/Debug/net48/*.Tests.exe; do
   xml="$(mktemp)"
   (cd "$(dirname "$dll")" && xvfb-run -a mono "$runner" "$(basename "$dll")" -xml "$xml") || rc=1
   p=$(grep -o 'passed="[0-9]*"' "$xml" | head -1 | tr -dc 0-9); f=$(grep -o 'failed="[0-9]*"' "$xml" | head -1 | tr -dc 0-9)

@@ -98,7 +98,7 @@ Public Class Form1
                     ' Also reached when CurVer was missing and OutlookVersion is empty, since the
                     ' path then has no version number in it.
                     MsgBox("Unable to determine the version of Outlook. The Installation is being aborted.", MsgBoxStyle.Critical, "Collaboration Addin Install")
-                    Me.Close()
+                    End
                 End If
             End If
 
@@ -150,16 +150,16 @@ Public Class Form1
                 setup = System.Diagnostics.Process.Start(psi)
             Catch
                 MsgBox("The Installation is being aborted.", MsgBoxStyle.Critical, "Collaboration Addin Install")
-                Me.Close()
+                End
             End Try
 
         Catch ex As Exception
             MsgBox("The install file was not found. The Installation is being aborted" + ControlChars.CrLf + ex.ToString(), MsgBoxStyle.Critical, "Collaboration Addin Install")
-            Me.Close()
+            End
         End Try
 
 
-        ' The watch starts on every path through Load, first checking after 250 ms.
+        ' The watch starts once the installer is started, first checking after 250 ms.
         Phase = 0
         Tmr = New System.Timers.Timer
         Tmr.Interval = QuarterSecond
@@ -186,7 +186,6 @@ Public Class Form1
             If TimeSpent > MaxTmOutInstl Then
                 Tmr.Interval = 100
                 Phase = Phases.Complete
-                Exit Sub
             End If
             Select Case Phase
                 Case Phases.NotStarted

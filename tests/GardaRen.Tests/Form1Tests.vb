@@ -6,6 +6,7 @@ Public Class Form1Tests
 
     Private ReadOnly strMedia As String = Path.Combine(Path.GetTempPath(), "GardaRenMedia" & Guid.NewGuid.ToString("N"))
     Private ReadOnly lstMsgs As New List(Of String)
+    Private blnEnded As Boolean
 
     Public Sub New()
         Dim strStandIn As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "setup.exe")
@@ -20,34 +21,41 @@ Public Class Form1Tests
 
     Private Sub SetOutlook(strVersion As String, Optional strBitness As String = Nothing)
         Registry.ClassesRoot.DeleteSubKeyTree("Outlook.Application", False)
-        If strVersion <> "" Then Registry.ClassesRoot.CreateSubKey("Outlook.Application\CurVer").SetValue("", "Outlook.Application." & strVersion)
-        If strBitness IsNot Nothing Then Registry.LocalMachine.CreateSubKey("Software\Microsoft\Office\" & strVersion & ".0\Outlook").SetValue("Bitness", strBitness)
+        If strVersion <> "" Then WriteValue(Registry.ClassesRoot.CreateSubKey("Outlook.Application\CurVer"), "", "Outlook.Application." & strVersion)
+        If strBitness IsNot Nothing Then WriteValue(Registry.LocalMachine.CreateSubKey("Software\Microsoft\Office\" & strVersion & ".0\Outlook"), "Bitness", strBitness)
     End Sub
 
-    ''' <summary>Shows Form1 in the media folder, closing any message box it raises, and returns what the installer stand-in logged.</summary>
+    ''' <summary>Sets the value and writes the key to Mono's registry files at once, where GardaRen's process reads it.</summary>
+    Private Sub WriteValue(key As RegistryKey, strName As String, strValue As String)
+        key.SetValue(strName, strValue)
+        key.Flush()
+        key.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Starts GardaRen in the media folder through GardaRenRun, which presses OK on its message boxes and
+    ''' prints them, with the watch's time-out shortened; waits for it to end and returns what the
+    ''' installer stand-in logged.
+    ''' </summary>
     Private Function RunGardaRen() As String
-        Environment.CurrentDirectory = strMedia
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     Dim fld = frmOpen.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                     If fld IsNot Nothing Then lstMsgs.Add(CStr(fld.GetValue(frmOpen))) : frmOpen.Close()
-                                 Next
-                             End Sub
-        tmr.Start()
-        Dim frm As New GardaRen.Form1
-        Try
-            frm.Show()
-        Catch ex As ObjectDisposedException
-            ' Load closed the form: the program ends there.
-        End Try
-        tmr.Stop()
+        Dim psi As New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GardaRen.Tests.exe") & " debug") With {
+            .WorkingDirectory = strMedia, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        psi.EnvironmentVariables("GARDAREN_TIMEOUT") = "2000"
+        Using prc As Process = Process.Start(psi)
+            Dim tskOut = prc.StandardOutput.ReadToEndAsync(), tskErr = prc.StandardError.ReadToEndAsync()
+            blnEnded = prc.WaitForExit(60000)
+            If Not blnEnded Then prc.Kill()
+            ' The installer stand-in writes to the same output.
+            For Each strLine As String In tskOut.Result.Split({vbLf}, StringSplitOptions.None)
+                If strLine.StartsWith("Message: ") Then lstMsgs.Add(strLine.Substring(9))
+            Next
+            Assert.DoesNotContain("Exception", tskErr.Result)
+        End Using
         Dim strLog As String = Path.Combine(strMedia, "setup.log")
-        Dim dtEnd As Date = Now.AddSeconds(30)
+        Dim dtEnd As Date = Now.AddSeconds(10)
         Do Until File.Exists(strLog) OrElse Now > dtEnd
             Threading.Thread.Sleep(200)
         Loop
-        frm.Dispose()
         Return If(File.Exists(strLog), File.ReadAllText(strLog), "")
     End Function
 
@@ -65,9 +73,10 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Outlook2007Uses32BitSetupIni()
+    Public Sub Outlook2007Uses32BitSetupIniAndEndsAtTheTimeOut()
         SetOutlook("12")
         Assert.Contains("setup.exe started in " & strMedia & " with Setup.ini: Product=32-bit", RunGardaRen())
+        Assert.True(blnEnded)
         Assert.True(File.Exists(Path.Combine(strMedia, "Setup64.ini")))
         Assert.Contains("Rename Setup32.ini", DebugLog())
     End Sub
@@ -91,7 +100,8 @@ Public Class Form1Tests
     <Fact>
     Public Sub NoOutlookAbortsWithMessage()
         SetOutlook("")
-        RunGardaRen()
+        Assert.Equal("", RunGardaRen())
+        Assert.True(blnEnded)
         Assert.Single(lstMsgs)
         Assert.StartsWith("Unable to determine the version of Outlook", lstMsgs(0))
         Assert.False(File.Exists(Path.Combine(strMedia, "Setup.ini")))
