@@ -183,4 +183,13 @@ Partial Public Class frmCstmzBtns
         onCmdAdvncd_Click() 'handle the click of the Advanced button
 
     End Sub
+    ''' <summary>
+    ''' Enter puts CR LF into a multi-line box, as Windows does (Mono puts a bare LF), so that
+    ''' saving turns every typed line break into "#NewLine#".
+    ''' </summary>
+    Private Sub MultiLine_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtSchdlTxt.KeyPress, txtTHTxt0.KeyPress, txtTHTxt1.KeyPress, txtLst0.KeyPress, txtLst1.KeyPress, txtInstrctns.KeyPress, txtWlcm.KeyPress
+
+        If e.KeyChar = vbCr Then e.Handled = True : CType(sender, TextBox).SelectedText = vbCrLf
+
+    End Sub
 End Class

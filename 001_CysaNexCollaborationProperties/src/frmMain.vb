@@ -58,7 +58,7 @@ Friend Class frmMain
             For i_indx = 0 To UBound(CBButtonArray, 2)
                 If CBButtonArray(13, i_indx) = 4 Then l_rs = True
             Next i_indx
-            If l_rs = False Then Call Parameters.SetPrmtr("RnStUp", "0") 'clears run setup repair
+            If l_rs = False Then Call Parameters.SetPrmtr("RnStUp", "0") : ParametersINI.UpdateData() 'clears run setup repair
         End If
 
         ' Unload and exit now

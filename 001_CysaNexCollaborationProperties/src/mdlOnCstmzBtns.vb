@@ -398,13 +398,13 @@ Module mdlOnCstmzBtns
                     .txtCSPLstLbl1.Text = GetCSPParm(ParmLbl, 1)
 
                     ParmLbl = "CSPLst"
-                    ' List values have their "#NextLine#" markers turned into line breaks before
+                    ' List values have their "#NewLine#" markers turned into line breaks before
                     ' display.
                     s = GetCSPParm(ParmLbl, 0)
-                    s = Replace(s, "#NextLine#", vbCrLf)
+                    s = Replace(s, "#NewLine#", vbCrLf)
                     .txtLst0.Text = s
                     s = GetCSPParm(ParmLbl, 1)
-                    s = Replace(s, "#NextLine#", vbCrLf)
+                    s = Replace(s, "#NewLine#", vbCrLf)
                     .txtLst1.Text = s
 
                     ' The ByRef form of GetPrmtr reuses s, first for the welcome text and then for

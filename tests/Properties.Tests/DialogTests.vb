@@ -193,4 +193,33 @@ Public Class DialogTests
         Assert.False(g_Cancel)
         Assert.Contains("<CSPPrmtr0>5550000</CSPPrmtr0>", File.ReadAllText(ParametersINI.g_DataFolder & "\Profiles.xml"))
     End Sub
+
+    ''' <summary>A setup button's list saved with two lines shows two lines when the dialog opens again.</summary>
+    <Fact>
+    Public Sub SetupListKeepsItsLines()
+        g_Btn = 4
+        ofrmCstmzBtns = New frmCstmzBtns
+        RunDialog(ofrmCstmzBtns, Sub() ofrmCstmzBtns.txtLst0.Text = "East" & vbCrLf & "West", ofrmCstmzBtns.cmdOK)
+        Reread()
+        ofrmCstmzBtns = New frmCstmzBtns
+        RunDialog(ofrmCstmzBtns, Sub() Assert.Equal("East" & vbCrLf & "West", ofrmCstmzBtns.txtLst0.Text), ofrmCstmzBtns.cmdCancel)
+    End Sub
+
+    ''' <summary>With no setup button, Done clears the run-setup flag in the settings file, so the add-in runs no setup again.</summary>
+    <Fact>
+    Public Sub DoneClearsRunSetupInTheFile()
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_TYP, 4) = 0
+        Parameters.SetPrmtr("RnStUp", "1")
+        Assert.True(ParametersINI.UpdateData())
+        Try
+            Using prc As Process = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Properties.Tests.exe")) With {.UseShellExecute = False})
+                Assert.True(prc.WaitForExit(60000))
+            End Using
+            Reread()
+            Assert.Equal("0", Parameters.GetPrmtr("RnStUp"))
+        Finally
+            ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_TYP, 4) = 4
+            ParametersINI.UpdateData()
+        End Try
+    End Sub
 End Class
