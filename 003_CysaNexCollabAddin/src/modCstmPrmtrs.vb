@@ -669,7 +669,7 @@ ExitRoutine:
         Try
 
             Dim myDir As String = System.IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
-            myDir = Replace(myDir, "file:\", "")
+            myDir = Replace(Replace(myDir, "file:\", ""), "file:", "")
             ' When the URL opens in Protected Mode and the OS version value is 6 or higher, the
             ' helper is first started at low integrity through LowProcess.
             If IsPrtctd(CookieURL) And g_OSVrsn >= 6 Then

@@ -544,12 +544,12 @@ Partial Module modOutlook
                     Select Case CInt(ParametersINI.CBButtonArray(13, BtnIndx))
                         Case 1
                             ' For schedule buttons, the location recorded becomes the schedule's
-                            ' own location rather than row 19.
+                            ' own location rather than row 19, when the schedule is this item's.
                             DoSchdl(MyEmail_f, InstncID, Action, True, BtnIndx)
-                            If g_objSchdl IsNot Nothing Then strDefaultLoc = g_objSchdl.Lctn : AddProperty("Sched")
+                            If g_objSchdl IsNot Nothing AndAlso g_objSchdl.BtnInstncId = InstncID Then strDefaultLoc = g_objSchdl.Lctn : AddProperty("Sched")
                         Case 2
                             DoWD(InstncID, Action, True, BtnIndx)
-                            If g_objWD IsNot Nothing Then AddProperty("WD")
+                            If g_objWD IsNot Nothing AndAlso g_objWD.BtnInstncId = InstncID Then AddProperty("WD")
                     End Select
                     ' Unlike the appointment path, placeholders here are filled even when
                     ' g_LineChanges is 0.

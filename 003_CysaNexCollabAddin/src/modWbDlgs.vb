@@ -78,6 +78,8 @@ Module modWbDlgs
             g_objWD.FrmNw = True 'This should = False when allocated to an item.
 
             If IsApntmnt Then
+                ' The appointment's slot, which its Close and Send handlers free the state by.
+                g_objWD.ItmIndx = CInt(ApntmntItm.UserProperties.Item("Indx").Value)
                 ' A stored PC that differs from the permanent code is taken as a one-time code and
                 ' selects index 1. Under Option Compare Text this comparison ignores case, so a
                 ' value differing only in case counts as the permanent code. Any stored PC marks

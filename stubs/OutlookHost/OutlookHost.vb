@@ -176,11 +176,17 @@ Module OutlookHost
     End Sub
 
     ''' <summary>
-    ''' Answers each modal dialog once: prints its title and text, then clicks (or types into) the
-    ''' controls the answer names, by name ending or text; a dialog none of them fits is closed.
+    ''' Answers each modal dialog each time it is shown: prints its title and text, then clicks (or
+    ''' types into) the controls the answer names, by name ending or text; a dialog none of them fits
+    ''' is closed. Each tick hands on to a new timer, whose ticks answer a dialog that a click here opens.
     ''' </summary>
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        CType(sender, Timer).Dispose()
+        Dim Tmr As New Timer With {.Interval = 300}
+        AddHandler Tmr.Tick, AddressOf AnswerDialogs
+        Tmr.Start()
         If m_Answr.Length > 0 AndAlso m_Answr(0) = "manual" Then Exit Sub
+        m_Dlgs.RemoveWhere(Function(F) F.IsDisposed OrElse Not F.Visible)
         For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not Frm.Modal OrElse Not Frm.Visible OrElse Not m_Dlgs.Add(Frm) Then Continue For
             Dim Fld As FieldInfo = Frm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)

@@ -174,14 +174,19 @@ Public Class ConnectTests
         Assert.Equal("Invitation.ics", oMl.Attachments.Single.FileName)
     End Sub
 
+    ''' <summary>Starts the Web Dialogs server stand-in on a free port of this machine and returns that port once it listens.</summary>
+    Private Function StartWebDialogsServer(ByRef oSrvr As Process) As Integer
+        Dim oLstnr As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        oLstnr.Start() : StartWebDialogsServer = CType(oLstnr.LocalEndpoint, Net.IPEndPoint).Port : oLstnr.Stop()
+        oSrvr = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WebDialogsServer.exe") & """ " & StartWebDialogsServer) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        oSrvr.StandardOutput.ReadLine() ' listening
+    End Function
+
     <Fact>
     Public Sub WebDialogsButtonGetsOneTimeCodeFromTheServerAndCloseCleansUp()
-        Dim intPrt As Integer
-        Dim oLstnr As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        oLstnr.Start() : intPrt = CType(oLstnr.LocalEndpoint, Net.IPEndPoint).Port : oLstnr.Stop()
-        Dim oSrvr As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WebDialogsServer.exe") & """ " & intPrt) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim oSrvr As Process = Nothing
+        Dim intPrt As Integer = StartWebDialogsServer(oSrvr)
         Try
-            oSrvr.StandardOutput.ReadLine() ' listening
             Connect("14")
             Parameters.SetPrmtr("HstNm", "http://127.0.0.1:" & intPrt)
             Dim oMl As Outlook.MailItem = NewItem(Outlook.OlItemType.olMailItem)
@@ -193,6 +198,47 @@ Public Class ConnectTests
             Assert.NotNull(g_objWD)
             oMl.RaiseClose()
             Assert.Null(g_objWD)
+        Finally
+            oSrvr.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>A second mail's Schedule click is refused (2004): that mail gets no schedule, and the invitation goes with the first mail.</summary>
+    <Fact>
+    Public Sub RefusedScheduleLeavesTheSecondMailWithoutTheSchedule()
+        Connect("14")
+        Dim oMl1 As Outlook.MailItem = NewItem(Outlook.OlItemType.olMailItem)
+        CallBack("RbnBtnClck", "EmlHmGrp1Btn1Std", "1")
+        Dim oMl2 As Outlook.MailItem = NewItem(Outlook.OlItemType.olMailItem)
+        CallBack("RbnBtnClck", "EmlHmGrp1Btn1Std", "1")
+        Assert.Contains(lstMsgs, Function(M) M.Contains("Message ID 2004"))
+        Assert.Null(oMl2.UserProperties("Sched"))
+        Assert.True(oMl2.RaiseSend())
+        Assert.Equal(0, oMl2.Attachments.Count)
+        Assert.True(oMl1.RaiseSend())
+        Assert.Equal("Invitation.ics", oMl1.Attachments.Single.FileName)
+    End Sub
+
+    ''' <summary>Closing an appointment above slot 0 frees its Web Dialogs state, so the next appointment in that slot gets a code of its own.</summary>
+    <Fact>
+    Public Sub ClosedAppointmentFreesWebDialogsForTheNextOne()
+        Dim oSrvr As Process = Nothing
+        Dim intPrt As Integer = StartWebDialogsServer(oSrvr)
+        Try
+            Connect("14")
+            Parameters.SetPrmtr("HstNm", "http://127.0.0.1:" & intPrt)
+            NewItem(Outlook.OlItemType.olAppointmentItem)
+            CallBack("RbnBtnClck", "AptHmGrp2Btn0Std", "0") ' the first click takes the appointment's slot
+            Dim oApt1 As Outlook.AppointmentItem = NewItem(Outlook.OlItemType.olAppointmentItem)
+            strAnswr = {"optOneTmPrtcpntCd", "btnOK"}
+            CallBack("RbnBtnClck", "AptHmGrp2Btn2Std", "2")
+            Dim strCd As String = CStr(oApt1.UserProperties("PC").Value)
+            oApt1.RaiseClose()
+            Dim oApt2 As Outlook.AppointmentItem = NewItem(Outlook.OlItemType.olAppointmentItem)
+            CallBack("RbnBtnClck", "AptHmGrp2Btn2Std", "2")
+            Assert.Equal(CStr(oApt1.UserProperties("Indx").Value), CStr(oApt2.UserProperties("Indx").Value))
+            Assert.Matches("^\d{8}$", CStr(oApt2.UserProperties("PC").Value))
+            Assert.NotEqual(strCd, CStr(oApt2.UserProperties("PC").Value))
         Finally
             oSrvr.Kill()
         End Try
