@@ -1,6 +1,6 @@
 ''' <summary>
-''' Runs GardaRen's Form1 as the program does, from an install media folder, for each registry
-''' layout an installed Outlook leaves. The debug log is on, since the test runner has arguments.
+''' Runs GardaRen.exe in a process of its own, from an install media folder, for each registry
+''' layout an installed Outlook leaves. The debug log is on, since it is given an argument.
 ''' </summary>
 Public Class Form1Tests
 
