@@ -174,21 +174,23 @@ Public Class ConnectTests
         Assert.Equal("Invitation.ics", oMl.Attachments.Single.FileName)
     End Sub
 
-    ''' <summary>Starts the Web Dialogs server stand-in on a free port of this machine and returns that port once it listens.</summary>
-    Private Function StartWebDialogsServer(ByRef oSrvr As Process) As Integer
+    ''' <summary>
+    ''' Starts the Web Dialogs server stand-in on a free port of this machine, connects the add-in and
+    ''' points its HstNm setting at the server once it listens.
+    ''' </summary>
+    Private Function ConnectToWebDialogsServer() As Process
         Dim oLstnr As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        oLstnr.Start() : StartWebDialogsServer = CType(oLstnr.LocalEndpoint, Net.IPEndPoint).Port : oLstnr.Stop()
-        oSrvr = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WebDialogsServer.exe") & """ " & StartWebDialogsServer) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        oSrvr.StandardOutput.ReadLine() ' listening
+        oLstnr.Start() : Dim intPrt As Integer = CType(oLstnr.LocalEndpoint, Net.IPEndPoint).Port : oLstnr.Stop()
+        ConnectToWebDialogsServer = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WebDialogsServer.exe") & """ " & intPrt) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        ConnectToWebDialogsServer.StandardOutput.ReadLine() ' listening
+        Connect("14")
+        Parameters.SetPrmtr("HstNm", "http://127.0.0.1:" & intPrt)
     End Function
 
     <Fact>
     Public Sub WebDialogsButtonGetsOneTimeCodeFromTheServerAndCloseCleansUp()
-        Dim oSrvr As Process = Nothing
-        Dim intPrt As Integer = StartWebDialogsServer(oSrvr)
+        Dim oSrvr As Process = ConnectToWebDialogsServer()
         Try
-            Connect("14")
-            Parameters.SetPrmtr("HstNm", "http://127.0.0.1:" & intPrt)
             Dim oMl As Outlook.MailItem = NewItem(Outlook.OlItemType.olMailItem)
             strAnswr = {"optOneTmPrtcpntCd", "btnOK"}
             CallBack("RbnBtnClck", "EmlHmGrp1Btn2Std", "2")
@@ -222,11 +224,8 @@ Public Class ConnectTests
     ''' <summary>Closing an appointment above slot 0 frees its Web Dialogs state, so the next appointment in that slot gets a code of its own.</summary>
     <Fact>
     Public Sub ClosedAppointmentFreesWebDialogsForTheNextOne()
-        Dim oSrvr As Process = Nothing
-        Dim intPrt As Integer = StartWebDialogsServer(oSrvr)
+        Dim oSrvr As Process = ConnectToWebDialogsServer()
         Try
-            Connect("14")
-            Parameters.SetPrmtr("HstNm", "http://127.0.0.1:" & intPrt)
             NewItem(Outlook.OlItemType.olAppointmentItem)
             CallBack("RbnBtnClck", "AptHmGrp2Btn0Std", "0") ' the first click takes the appointment's slot
             Dim oApt1 As Outlook.AppointmentItem = NewItem(Outlook.OlItemType.olAppointmentItem)

@@ -7,13 +7,14 @@ Module GardaRenRun
 
     <STAThread>
     Sub Main(args As String())
+        Dim strTmOut As String = Environment.GetEnvironmentVariable("GARDAREN_TIMEOUT")
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
                                  For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList()
                                      Dim fld = frmOpen.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                      If fld IsNot Nothing Then Console.WriteLine("Message: " & CStr(fld.GetValue(frmOpen))) : frmOpen.Close()
                                      fld = frmOpen.GetType().GetField("MaxTmOutInstl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                     If fld IsNot Nothing AndAlso Environment.GetEnvironmentVariable("GARDAREN_TIMEOUT") IsNot Nothing Then fld.SetValue(frmOpen, CInt(Environment.GetEnvironmentVariable("GARDAREN_TIMEOUT")))
+                                     If fld IsNot Nothing AndAlso strTmOut IsNot Nothing Then fld.SetValue(frmOpen, CInt(strTmOut))
                                  Next
                              End Sub
         tmr.Start()
