@@ -52,10 +52,10 @@ Public Class Form1
             Dim proc As New ProcessStartInfo
             Dim Setup3 As Boolean = True
 
-            ' OSVersion reads like "6.1.7601.65536"; its first character, here 6, gates the
+            ' OSVersion reads like "6.1.7601.65536"; its major version, here 6, gates the
             ' administrator check below.
             Dim strOSVersion As String = My.Computer.Info.OSVersion
-            strOSVersion = Mid(strOSVersion, 1, 1)
+            strOSVersion = Split(strOSVersion, ".")(0)
             Dim intOSVersion As Integer = CInt(strOSVersion)
 
             ' Below this major version Setup3 stays True, so the installer is started without the
@@ -236,8 +236,9 @@ Public Class Form1
                     Phase = Phases.Complete
                     allProc = Process.GetProcesses
                     For Each p In allProc
-                        ' Option Compare Text makes this name comparison case-insensitive.
-                        If p.Id = MySetupProcId And p.ProcessName = "Setup" Then
+                        ' Option Compare Text makes this name comparison case-insensitive; Like
+                        ' matches setup.exe and setup03.exe.
+                        If p.Id = MySetupProcId And p.ProcessName Like "Setup*" Then
                             If DbgMode Then
                                 My.Computer.FileSystem.WriteAllText("C:\Temp\GardaRenTest.txt", "4 Found by pid, Time Spent=" + CStr(TimeSpent) + ", p.Id=" + CStr(p.Id) + " ProcessName=" + p.ProcessName + ControlChars.CrLf, True)
                             End If
@@ -317,6 +318,7 @@ Public Class Form1
             Tmr.Start()
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
+            Tmr.Start()
         End Try
     End Sub
 
@@ -331,7 +333,7 @@ Public Class Form1
         Dim frk As Microsoft.Win32.RegistryKey = Nothing
         frk = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(rvKey, False)
         If frk IsNot Nothing Then
-            ReturnVersion = CStr(frk.GetValue(String.Empty))
+            ReturnVersion = CStr(frk.GetValue(String.Empty, String.Empty))
             ' If the default value is missing, CStr gives an empty string, LastIndexOf returns -1
             ' and Substring(0) keeps it empty.
             ReturnVersion = ReturnVersion.Substring(ReturnVersion.LastIndexOf(".") + 1)
