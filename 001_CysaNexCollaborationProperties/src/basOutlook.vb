@@ -65,7 +65,7 @@ Module basOutlook
         If KeyAscii < 32 Or KeyAscii > 126 Then ValidChar = False 'ignore non-printable characters
         If KeyAscii = 34 Then ValidChar = False 'ignore double quote
         'allow ctrl-c, ctrl-v, ctrl-x, backspace, tab and ctrl-z
-        If KeyAscii = 8 Or KeyAscii = 9 Or KeyAscii = 3 Or KeyAscii = 22 Or KeyAscii = 24 Then ValidChar = True
+        If KeyAscii = 8 Or KeyAscii = 9 Or KeyAscii = 3 Or KeyAscii = 22 Or KeyAscii = 24 Or KeyAscii = 26 Then ValidChar = True
     End Function
 
     Public Function ComputerName() As String
@@ -128,6 +128,7 @@ Module basOutlook
 
         frm.ShowDialog()
         frm.Close()
+        frm.Dispose()
         'ShowDialog will block until the child form is unloaded.
 
     End Sub

@@ -200,13 +200,17 @@ Public Class clsProfileCollection
 
     ''' <summary>
     ''' Both steps get False, so the file is written only once, after the re-add. A renamed profile
-    ''' drops its old entry and goes in under its new name.
+    ''' drops its old entry and goes in under its new name; when that name is in use and the user
+    ''' cancels, it goes back in under its original name.
     ''' </summary>
     Friend Sub updateProfile(ByVal strOriginalProfileName As String, ByVal oProfile As clsProfile)
 
         'We basically need to delete the old version of the profile and then re-add the updated version
         Call deleteProfile(strOriginalProfileName, False)
-        Call addProfile(oProfile, False)
+        If Not addProfile(oProfile, False) Then
+            oProfile.ProfilePrmtrName = strOriginalProfileName
+            Call addProfile(oProfile, False)
+        End If
 
         'Finally update disk file
         Call WriteFile(m_objProfiles)

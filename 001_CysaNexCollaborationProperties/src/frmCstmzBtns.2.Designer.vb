@@ -1308,7 +1308,7 @@ Partial Class frmCstmzBtns
         Me.txtCSPPrmtrLbl3.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtCSPPrmtrLbl3.Size = New System.Drawing.Size(173, 20)
         Me.txtCSPPrmtrLbl3.TabIndex = 19
-        Me.txtCSPPrmtrLbl3.Text = "International Dial-in Number:"""
+        Me.txtCSPPrmtrLbl3.Text = "International Dial-in Number:"
         Me.txtCSPPrmtrLbl3.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'txtCSPPrmtrLbl2

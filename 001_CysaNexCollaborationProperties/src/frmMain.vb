@@ -20,6 +20,7 @@ Friend Class frmMain
         ' ShowDialog blocks until the dialog closes, so the reference is cleared only after the
         ' user is done with it.
         mdlCollabCustom.ofrmCstmzBtns.ShowDialog()
+        mdlCollabCustom.ofrmCstmzBtns.Dispose()
         Button = Nothing
         mdlCollabCustom.ofrmCstmzBtns = Nothing
 	End Sub

@@ -420,8 +420,8 @@ Module mdlOnCstmzBtns
                     ' Maximum 549 and a top value of 500.
                     .PctrInr.Height = .txtLst1.Top + .txtLst1.Height + 24
                     .VScroll1.Maximum = .PctrInr.Height - .PctrOutr.Height + .VScroll1.LargeChange - 1
-                    ' The data folder is appended to the label's existing text.
-                    .lblGrphcDrctry.Text = .lblGrphcDrctry.Text & ParametersINI.g_DataFolder
+                    ' The label shows its designer text followed by the data folder.
+                    .lblGrphcDrctry.Text = "Graphics files must be located in " & ParametersINI.g_DataFolder
             End Select
 
 
@@ -873,6 +873,12 @@ Module mdlOnCstmzBtns
                     .txtTHTxt0.Font = New Font("MS Sans Serif", 8)
                 Else
                     .txtTHTxt0.Font = New Font("MS Sans Serif", 6)
+                End If
+            Else
+                If .FinePrintCheckBox1.CheckState = CheckState.Unchecked Then
+                    .txtTHTxt1.Font = New Font("MS Sans Serif", 8)
+                Else
+                    .txtTHTxt1.Font = New Font("MS Sans Serif", 6)
                 End If
             End If
         End With

@@ -7,6 +7,7 @@ Public Class DialogTests
 
     Private Shared frmMn As frmMain
     Private Shared ReadOnly lstMsgs As New List(Of String)
+    Private Shared rsltMsg As DialogResult = DialogResult.OK
 
     ''' <summary>Starts the program once, with ApplicationData pointing at a fresh copy of the settings folder.</summary>
     Public Sub New()
@@ -14,12 +15,12 @@ Public Class DialogTests
         Dim strCfg As String = Path.Combine(Path.GetTempPath(), "PropertiesTests" & Guid.NewGuid.ToString("N"))
         My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Collaboration Addin"), Path.Combine(strCfg, "Collaboration Addin"))
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", strCfg)
-        ' Message boxes the handlers show are read and closed, as a user pressing OK would.
+        ' Message boxes the handlers show are read and closed, as a user pressing OK (rsltMsg) would.
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
                                  For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList()
                                      Dim fld = frmOpen.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                     If fld IsNot Nothing Then lstMsgs.Add(CStr(fld.GetValue(frmOpen))) : frmOpen.DialogResult = DialogResult.OK
+                                     If fld IsNot Nothing Then lstMsgs.Add(CStr(fld.GetValue(frmOpen))) : frmOpen.DialogResult = rsltMsg
                                  Next
                              End Sub
         tmr.Start()
@@ -192,6 +193,53 @@ Public Class DialogTests
         HndlStUpBtn_Click()
         Assert.False(g_Cancel)
         Assert.Contains("<CSPPrmtr0>5550000</CSPPrmtr0>", File.ReadAllText(ParametersINI.g_DataFolder & "\Profiles.xml"))
+    End Sub
+
+    ''' <summary>A profile renamed to a name in use keeps its own name when the user cancels at the prompt.</summary>
+    <Fact>
+    Public Sub CancelledRenameKeepsTheProfile()
+        Dim strNm As String = g_objCurrentProfile.ProfilePrmtrName
+        Dim oOthr As clsProfile = g_objProfiles.getProfileTemplate
+        oOthr.ProfilePrmtrName = "Other " & strNm
+        g_objProfiles.addProfile(oOthr)
+        If Not g_objProfiles.containsProfileName(strNm) Then g_objProfiles.addProfile(g_objCurrentProfile)
+        g_objCurrentProfile.ProfilePrmtrName = oOthr.ProfilePrmtrName
+        rsltMsg = DialogResult.Cancel
+        Try
+            g_objProfiles.updateProfile(strNm, g_objCurrentProfile)
+        Finally
+            rsltMsg = DialogResult.OK
+        End Try
+        Assert.Same(g_objCurrentProfile, g_objProfiles.getProfileByName(strNm))
+        Assert.Contains("<ProfilePrmtrName>" & strNm & "</ProfilePrmtrName>", File.ReadAllText(ParametersINI.g_DataFolder & "\Profiles.xml"))
+    End Sub
+
+    ''' <summary>The welcome preview shows the typed text also when the data folder holds no custom image.</summary>
+    <Fact>
+    Public Sub WelcomePreviewShowsWithoutCustomImage()
+        Dim strImg As String = ParametersINI.g_DataFolder & "\ca499x58.bmp"
+        File.Move(strImg, strImg & ".away")
+        Dim strShwn As String = Nothing
+        Dim tmr As New Timer With {.Interval = 300}
+        AddHandler tmr.Tick, Sub()
+                                 For Each frm As frmStUp In Application.OpenForms.OfType(Of frmStUp).ToList()
+                                     tmr.Stop()
+                                     strShwn = frm.lblWlcm.Text
+                                     frm.btnOK.PerformClick()
+                                 Next
+                             End Sub
+        Try
+            g_Btn = 4
+            ofrmCstmzBtns = New frmCstmzBtns
+            tmr.Start()
+            RunDialog(ofrmCstmzBtns, Sub()
+                                         ofrmCstmzBtns.txtWlcm.Text = "Welcome aboard"
+                                         ofrmCstmzBtns.cmdWlcm.PerformClick()
+                                     End Sub, ofrmCstmzBtns.cmdCancel)
+        Finally
+            File.Move(strImg & ".away", strImg)
+        End Try
+        Assert.Equal("Welcome aboard", strShwn)
     End Sub
 
     ''' <summary>A setup button's list saved with two lines shows two lines when the dialog opens again.</summary>
