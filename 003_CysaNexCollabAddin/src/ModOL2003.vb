@@ -60,8 +60,8 @@ Module ModOL2003
         'Note: StaticTxt3 is used for Button 6: Signature Button
         'Note: StaticTxt4 and StaticTxt5 are used for Button 2
         If CStr(BodyTxt3) = String.Empty Then BodyTxt3 = " "
-        ' A blank Static becomes a single space, and the Trim tests below treat that space as
-        ' having no remembered text.
+        ' A blank Static becomes a single space, and the Trim tests and the trimmed Replace targets
+        ' below treat that space as having no remembered text.
         If CStr(BodyTxt4) = String.Empty Then BodyTxt4 = " "
         If CStr(BodyTxt5) = String.Empty Then BodyTxt5 = " "
 
@@ -159,7 +159,7 @@ Module ModOL2003
         If Not (Trim(ThisL2) = "") And g_LineChanges = 1 Then
             If Not (Trim(BodyTxt2(BtnIndx)) = "") And Not InStr(HoldBdy, BodyTxt2(BtnIndx)) = 0 Then
                 HoldBdy = Replace(HoldBdy, BodyTxt2(BtnIndx), ThisL2)
-            ElseIf NumericOnly(CBButtonArray(17, BtnIndx)) = 0 Then
+            ElseIf NumericOnly(CBButtonArray(16, BtnIndx)) = 0 Then
                 InstrVar = InStr(HoldBdy, LogoTxt) - 2
                 RstVar = Mid(HoldBdy, InstrVar)
                 HoldBdy = Left(HoldBdy, InstrVar - 1) & ThisL2 & vbCrLf & RstVar
@@ -187,10 +187,10 @@ Module ModOL2003
             ' other non-1 mode deletes it and empties the copy.
             If ThsBtnTyp = 1 Then
                 If g_LineChanges = 2 Then
-                    HoldBdy = Replace(HoldBdy, BodyTxt3, ThisL1 & vbCrLf)
+                    HoldBdy = Replace(HoldBdy, Trim(BodyTxt3), ThisL1 & vbCrLf)
                     BodyTxt3 = ThisL1 & vbCrLf
                 Else
-                    HoldBdy = Replace(HoldBdy, BodyTxt3, "")
+                    HoldBdy = Replace(HoldBdy, Trim(BodyTxt3), "")
                     BodyTxt3 = ""
                 End If
             End If
@@ -198,13 +198,13 @@ Module ModOL2003
             ' The same replace-or-clear logic for Button 2, applied to both of its lines.
             If ThsBtnTyp = 2 Then
                 If g_LineChanges = 2 Then
-                    HoldBdy = Replace(HoldBdy, BodyTxt4, ThisL1 & vbCrLf)
-                    HoldBdy = Replace(HoldBdy, BodyTxt5, ThisL2 & vbCrLf)
+                    HoldBdy = Replace(HoldBdy, Trim(BodyTxt4), ThisL1 & vbCrLf)
+                    HoldBdy = Replace(HoldBdy, Trim(BodyTxt5), ThisL2 & vbCrLf)
                     BodyTxt4 = ThisL1 & vbCrLf
                     BodyTxt5 = ThisL2 & vbCrLf
                 Else
-                    HoldBdy = Replace(HoldBdy, BodyTxt4, "")
-                    HoldBdy = Replace(HoldBdy, BodyTxt5, "")
+                    HoldBdy = Replace(HoldBdy, Trim(BodyTxt4), "")
+                    HoldBdy = Replace(HoldBdy, Trim(BodyTxt5), "")
                     BodyTxt4 = ""
                     BodyTxt5 = ""
                 End If
@@ -265,6 +265,7 @@ Module ModOL2003
         Dim oAttachment As Outlk.Attachment = Nothing
         Dim oPA As Outlk.PropertyAccessor
         Dim doc As Object = Nothing
+        Dim LogoAdded As Boolean = False
 
         ' These are separate from EditTextBody's arrays and hold the HTML built for each button's
         ' last click.
@@ -322,6 +323,7 @@ Module ModOL2003
 
         'Find Location and edit Logo
         If InStr(HoldBdy, "<!--==START=LOGO==-->") = 0 And Not ThisLogo = "" Then
+            LogoAdded = True
             'Identify where message is to be placed on the screen
             MsgLoc = InStr(HoldBdy, "</BODY>")
             MsgTxt = Mid(HoldBdy, MsgLoc)
@@ -434,34 +436,37 @@ Module ModOL2003
         ''''''''''''''''''''''''''''''''''''''''''''
         'Attach Logo to the MailItem
         ''''''''''''''''''''''''''''''''''''''''''''
-        'Add the PNG Flag and Name the Attachment
-        oAttachments = ThisMailItem.Attachments
-        'Add the image and then find the attachment that holds it.
-        oAttachment = oAttachments.Add(ThisLogo)
-        ' The reference returned by Add is dropped. The loop then picks the attachment whose
-        ' PathName equals the logo path, and Exit For leaves oAttachment set to that match.
-        oAttachment = Nothing
-        For Each oAttachment In oAttachments
-            If oAttachment.PathName = ThisLogo Then Exit For
-        Next
-        oAttachments = Nothing
-        ' PropertyAccessor writes MAPI properties on the chosen attachment by schema path.
-        oPA = oAttachment.PropertyAccessor
-        'Now the trick is to make the image embedded (otherwise, you'll see a little embedded image icon in the message
-        'In order to make the image embedded, you must set the PR_ATTACH_FLAGS property to 4.
-        'In addition, you need to set the content-ID which is any string that you make up
-        'and the PR_ATTACH_MIME_TAG which is the mime type (i.e. image/png).
-        Const Pschma As String = "http://schemas.microsoft.com/mapi/proptag"
+        ' The logo is attached by the click that put its markup in, once per item.
+        If LogoAdded Then
+            'Add the PNG Flag and Name the Attachment
+            oAttachments = ThisMailItem.Attachments
+            'Add the image and then find the attachment that holds it.
+            oAttachment = oAttachments.Add(ThisLogo)
+            ' The reference returned by Add is dropped. The loop then picks the attachment whose
+            ' PathName equals the logo path, and Exit For leaves oAttachment set to that match.
+            oAttachment = Nothing
+            For Each oAttachment In oAttachments
+                If oAttachment.PathName = ThisLogo Then Exit For
+            Next
+            oAttachments = Nothing
+            ' PropertyAccessor writes MAPI properties on the chosen attachment by schema path.
+            oPA = oAttachment.PropertyAccessor
+            'Now the trick is to make the image embedded (otherwise, you'll see a little embedded image icon in the message
+            'In order to make the image embedded, you must set the PR_ATTACH_FLAGS property to 4.
+            'In addition, you need to set the content-ID which is any string that you make up
+            'and the PR_ATTACH_MIME_TAG which is the mime type (i.e. image/png).
+            Const Pschma As String = "http://schemas.microsoft.com/mapi/proptag"
 
-        '*******************************
-        'Outlook 2003-2007 Code Start
-        '*******************************
-        'Make it embedded to the message body
-        oPA.SetProperty(Pschma & "/0x370E001E", "image/jpeg")
-        ' This content-ID value must stay the same as the "cid:MyLogoImage" used in the IMG src,
-        ' or the inline image will not resolve.
-        oPA.SetProperty(Pschma & "/0x3712001E", "MyLogoImage")
-        oPA.SetProperty(Pschma & "/0x7FFE000B", True)
+            '*******************************
+            'Outlook 2003-2007 Code Start
+            '*******************************
+            'Make it embedded to the message body
+            oPA.SetProperty(Pschma & "/0x370E001E", "image/jpeg")
+            ' This content-ID value must stay the same as the "cid:MyLogoImage" used in the IMG src,
+            ' or the inline image will not resolve.
+            oPA.SetProperty(Pschma & "/0x3712001E", "MyLogoImage")
+            oPA.SetProperty(Pschma & "/0x7FFE000B", True)
+        End If
 
         ' Clearing the COM references lets Outlook objects be released.
         oPA = Nothing

@@ -21,8 +21,8 @@ Friend Class OutAddin
     Private Const OutAddin_marker As String = "^*|OutAddin.cls,$Revision: 12 $,$Date: 7/04/13 3:56p $|"
 
     ''' <summary>
-    ''' Reads the file version of kernel32.dll and returns only its first character as a number,
-    ''' e.g. "6.1.7601..." gives 6.
+    ''' Reads the file version of kernel32.dll and returns its major version as a number, e.g.
+    ''' "6.1.7601..." gives 6 and "10.0.19041..." gives 10.
     ''' </summary>
     Private Function OSVersion() As Integer
         Dim VInfo As FileVersionInfo
@@ -32,7 +32,7 @@ Friend Class OutAddin
 
         VInfo = FileVersionInfo.GetVersionInfo("c:\windows\system32\kernel32.dll")
         FV = VInfo.FileVersion
-        FVSbstr = Left$(FV, 1)
+        FVSbstr = Split(FV, ".")(0)
         fVersion = CInt(FVSbstr)
 
         OSVersion = fVersion

@@ -224,8 +224,12 @@ Public Class clsProfileCollection
 
         ' Deleting under the original name before adding lets a profile be renamed. Both steps
         ' skip saving, so the file is written once, at the end.
+        ' A name already in use that the user cancels puts the profile back under its original name.
         deleteProfile(strOriginalProfileName, False)
-        addProfile(oProfile, False)
+        If Not addProfile(oProfile, False) Then
+            oProfile.ProfilePrmtrName = strOriginalProfileName
+            addProfile(oProfile, False)
+        End If
         WriteFile(m_objProfiles)
 
     End Sub

@@ -185,7 +185,7 @@ CleanUp:
     ''' </summary>
     Friend Sub AddCstmBrExpl(ByVal MyCmdBr As office.CommandBar, ByVal ThsCntrlNm As String,
         ByVal GrpLbl As String, ByVal TlTp As String, ByVal ThsItmTyp As Outlook.OlObjectClass, _
-            ByVal Shw As Integer, ByVal oBtn As office.CommandBarButton, ByVal BtnIndx As Integer)
+            ByVal Shw As Integer, ByRef oBtn As office.CommandBarButton, ByVal BtnIndx As Integer)
 
         If g_CntrlBtn Then AddCntrl(MyCmdBr, ThsCntrlNm)
         ' g_BgnGrp is set once before the header and again before the buttons. This way both the
@@ -572,7 +572,7 @@ CleanUp:
             On Error Resume Next
             COECmbr = COECmbrs.Item(g_OECmdBrNm)
             ' Error handling is reset after the lookup. In the separate-bars branch, a suffixed
-            ' bar that was never created (its group had no buttons) raises to the caller.
+            ' bar that was never created (its group had no buttons) is skipped.
             On Error GoTo 0
 
             If Not COECmbr Is Nothing Then
@@ -581,6 +581,7 @@ CleanUp:
 
                 If Not CntrlBtn Is Nothing Then CntrlBtn.Visible = Not g_ShowProfileBtn
             Else
+                On Error Resume Next
                 COECmbrs.Item(g_OECmdBrNm & "Apt").Visible = Not g_ShowProfileBtn
                 COECmbrs.Item(g_OECmdBrNm & "Eml").Visible = Not g_ShowProfileBtn
                 COECmbrs.Item(g_OECmdBrNm & "Cstm").Visible = Not g_ShowProfileBtn

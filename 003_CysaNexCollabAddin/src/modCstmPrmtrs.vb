@@ -463,6 +463,7 @@ Module modCstmPrmtrs
         Dim lngWork As Long
         Dim strCRCString As String
         Dim strIPWork As String = ""
+        Dim fsd As System.IO.FileStream = Nothing
 
         ' These values can come from ReadCstmPrmtrs, which runs just before this routine in
         ' ReadCstmData.
@@ -520,7 +521,7 @@ Module modCstmPrmtrs
                     Throw New System.IO.IOException("The logo file name does not name a file in the data folder.")
                 End If
                 'Write the base64 decoded content to a bitmap file in the Data Folder
-                Dim fsd As New System.IO.FileStream( _
+                fsd = New System.IO.FileStream( _
                     strFileName, _
                     System.IO.FileMode.Create, _
                     System.IO.FileAccess.ReadWrite)
@@ -560,6 +561,7 @@ ExitRoutine:
         ' lets it finish whatever state the objects are in.
         objCy = Nothing
         objCrC = Nothing
+        If fsd IsNot Nothing Then fsd.Dispose()
 
     End Sub
 

@@ -714,6 +714,7 @@ Partial Module modOutlook
         Parameters.GetPrmtr("RENRAVELLogoCRC", strLogoCrc)
         FStream = New System.IO.FileStream(g_DataFolder + "\" + strLogoFl, IO.FileMode.Open, IO.FileAccess.Read)
         lCrc = simpleCrc.GetCrc32(FStream)
+        FStream.Dispose()
         ' Hex gives the CRC without leading zeros, and Right keeps at most the last eight digits,
         ' so &H0A1B2C3D compares as "A1B2C3D". Option Compare Text makes the comparison
         ' case-insensitive.
@@ -732,6 +733,7 @@ Partial Module modOutlook
         g_LogoImg = strLogoFl
         FStream = New System.IO.FileStream(g_DataFolder + "\" + g_LogoImg, IO.FileMode.Open, IO.FileAccess.Read)
         lCrc = simpleCrc.GetCrc32(FStream)
+        FStream.Dispose()
         If Microsoft.VisualBasic.Right(Hex(lCrc), 8) <> strLogoCrc Then
             MsgBoxMsg("Message ID 2000 - The CSP Logo file is corrupt." + ControlChars.Cr +
            "You must re-install the application or restore the original logo file." + Environment.NewLine +
@@ -749,6 +751,7 @@ Partial Module modOutlook
             Parameters.GetPrmtr("DsplyLogoCRC", strLogoCrc)
             FStream = New System.IO.FileStream(g_DataFolder + "\" + g_LogoImg, IO.FileMode.Open, IO.FileAccess.Read)
             lCrc = simpleCrc.GetCrc32(FStream)
+            FStream.Dispose()
             If Microsoft.VisualBasic.Right(Hex(lCrc), 8) <> strLogoCrc Then
                 MsgBoxMsg("Message ID 2002 - The Logo file is corrupt." + ControlChars.Cr +
                "You must re-install the application or restore the original logo file." + Environment.NewLine +
@@ -815,7 +818,7 @@ Partial Module modOutlook
         If g_objSchdl IsNot Nothing Then
             ' The shared schedule or WD object is dropped only when its BtnInstncId equals this
             ' item's Indx property. Closing one item therefore leaves another item's object alive.
-            If ThisMailItem.UserProperties("Indx").Value IsNot Nothing Then
+            If ThisMailItem.UserProperties("Indx") IsNot Nothing Then
                 If g_objSchdl.BtnInstncId = CInt(ThisMailItem.UserProperties("Indx").Value) Then g_objSchdl = Nothing
             End If
         End If

@@ -42,8 +42,8 @@ Module modStUp
             ' paragraphs of continous text to be displayed as written in the properties
             WlcmTxt = Replace(WlcmTxt, "#NewLine#", System.Environment.NewLine, , , CompareMethod.Text)
             With frmStUp
-                ' allow for custom images
-                .imgLgo.Image = System.Drawing.Image.FromFile( _
+                ' allow for custom images, when the data folder holds one, as CstmImg does
+                If Dir(ParametersINI.g_DataFolder & "\ca499x58.bmp") <> "" Then .imgLgo.Image = System.Drawing.Image.FromFile( _
                     Replace(ParametersINI.g_DataFolder & "\ca499x58.bmp", "\", System.IO.Path.DirectorySeparatorChar))
                 .lblInstrctns.Visible = False
                 .lblWlcm.Text = WlcmTxt

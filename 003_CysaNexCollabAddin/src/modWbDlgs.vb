@@ -241,7 +241,7 @@ Module modWbDlgs
 
         oWbClnt = New WebClient
         'Send the XML request to the server 
-        LclRspns = oWbClnt.DownloadString(LclURL + XMLSnd)
+        LclRspns = oWbClnt.DownloadString(LclURL + Uri.EscapeDataString(XMLSnd))
         ' The text-mode search ignores case, so result='ok' also counts as success.
         If InStr(LclRspns, "result='OK'", CompareMethod.Text) <> 0 Then
             ' Len("conference-id'") is 14, plus 1 gives 15, which is the length of
@@ -282,7 +282,7 @@ Module modWbDlgs
         XMLSnd = "<WDAPI type='call' name='updateAllocatedConference'>" + _
                 "<PARAMETERS><SUBSCRIBER svc-prov='" + g_objWD.SrvcPrvdr + "' sec-svc-prov='' subscriber-id='' check='' passcode='' info1='' info2='' />" + _
                 "<CONFERENCE conference-id='" + g_objWD.OTPrtcpntCd + "'/>" + _
-                "<SESSION sendreport='" + Chckd + "' reportemail='" + g_objWD.EmlAdrs + "' reportmemo1='" + g_objWD.Mm1 + "' reportmemo2='" + g_objWD.Mm2 + "' access-code='" + g_objWD.OTPrtcpntCd + "'/>" + _
+                "<SESSION sendreport='" + Chckd + "' reportemail='" + System.Security.SecurityElement.Escape(g_objWD.EmlAdrs) + "' reportmemo1='" + System.Security.SecurityElement.Escape(g_objWD.Mm1) + "' reportmemo2='" + System.Security.SecurityElement.Escape(g_objWD.Mm2) + "' access-code='" + g_objWD.OTPrtcpntCd + "'/>" + _
                 "<BRAND name='" + g_objWD.BrndNm + "'/>" + _
                 "</PARAMETERS></WDAPI>"
 
@@ -290,7 +290,7 @@ Module modWbDlgs
 
         oWbClnt = New WebClient
         'Send the XML request to the server 
-        LclRspns = oWbClnt.DownloadString(LclURL + XMLSnd)
+        LclRspns = oWbClnt.DownloadString(LclURL + Uri.EscapeDataString(XMLSnd))
         If InStr(LclRspns, "result='OK'", CompareMethod.Text) <> 0 Then
             DoUpdateAllocatedConference = True
         Else
@@ -322,7 +322,7 @@ Module modWbDlgs
 
         oWbClnt = New WebClient
         'Send the XML request to the server 
-        LclRspns = oWbClnt.DownloadString(LclURL + XMLSnd)
+        LclRspns = oWbClnt.DownloadString(LclURL + Uri.EscapeDataString(XMLSnd))
         If InStr(LclRspns, "result='OK'", CompareMethod.Text) <> 0 Then
             ' The = test ignores case under Option Compare Text, so "True" also gives Checked,
             ' while a missing attribute yields "" and Unchecked.
@@ -359,9 +359,9 @@ Module modWbDlgs
 
         oWbClnt = New WebClient
         'Send the XML request to the server 
-        LclRspns = oWbClnt.DownloadString(LclURL + XMLSnd)
+        LclRspns = oWbClnt.DownloadString(LclURL + Uri.EscapeDataString(XMLSnd))
         DoRemoveAllocatedConference = True
-        DoRemoveAllocatedConference = False
+        If InStr(LclRspns, "result='OK'", CompareMethod.Text) = 0 Then DoRemoveAllocatedConference = False
         oWbClnt.Dispose()
     End Function
 

@@ -41,7 +41,7 @@ Module WebDialogsServer
 
     ''' <summary>
     ''' Answers one GET of /register/api/main.asp?xml=&lt;WDAPI ...&gt;. Everything after "xml=" is the
-    ''' request (the add-in does not escape '&amp;' in it).
+    ''' request, URL-escaped by the add-in.
     ''' </summary>
     Function HndlRqst(ByVal RawUrl As String) As String
         Dim I As Integer = RawUrl.IndexOf("?")

@@ -91,11 +91,18 @@ Public Class AddinSlipsTests
         ParametersINI.CBButtonArray(10, 0) = "Line 2"
         ParametersINI.CBButtonArray(15, 0) = "1"
         Parameters.SetPrmtr("CBExplr", "1")
+        For intBtn As Integer = 0 To 4 : ParametersINI.CBButtonArray(12, intBtn) = "3" : Next ' no button in the custom group
         m_oApp = New Outlook.Application("11.0.0.8312")
         g_OLVrsn = 11
         g_OECmdBrNm = Parameters.GetPrmtr("OECmdBrNm")
         AddCmdBrExpl(m_oApp.ActiveExplorer.CommandBars, g_OECmdBrNm)
         Assert.Equal(" Email ", m_oApp.ActiveExplorer.CommandBars(g_OECmdBrNm & "Eml").FindControl(Tag:="JCSCBB100Eml").Caption)
+        ' the profile button's switch hides the bars there are, the custom group having none
+        m_olExplorer = m_oApp.ActiveExplorer
+        g_ShowProfileBtn = True
+        ResetCmdBarBtns()
+        g_ShowProfileBtn = False
+        Assert.False(m_oApp.ActiveExplorer.CommandBars(g_OECmdBrNm & "Eml").Visible)
 
         ' OnConnection hands Outlook's inspectors to Connect after InitHandler; here they are handed on alone.
         GetType(Connect).GetProperty("m_colInspectors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(New Connect, m_oApp.Inspectors)
@@ -104,7 +111,43 @@ Public Class AddinSlipsTests
         CType(oMail.GetInspector.CommandBars(g_OECmdBrNm).FindControl(Tag:="JCSCBB0"), CommandBarButton).Execute()
         Assert.Contains("<FONT SIZE=1 FACE='Times New Roman'>Join the meeting: <A href='http://www.example.com/join'>Join</A>", oMail.HTMLBody)
         Assert.Contains("<A href='http://www.example.com/line2'>Line 2</A>", oMail.HTMLBody)
+        CType(oMail.GetInspector.CommandBars(g_OECmdBrNm).FindControl(Tag:="JCSCBB0"), CommandBarButton).Execute()
+        Assert.Equal(1, oMail.Attachments.Count) ' the logo, once
         oMail.RaiseClose()
+    End Sub
+
+    ''' <summary>
+    ''' The plain-text routine: line 2 goes where its own position row (16) says, and a schedule line
+    ''' cleared or replaced with nothing remembered leaves the body's text alone.
+    ''' </summary>
+    <Fact>
+    Public Sub PlainTextBodyPlacesLine2ByItsRowAndClearsOnlyRememberedText()
+        ParametersINI.CBButtonArray(16, 0) = "1"
+        ParametersINI.CBButtonArray(17, 0) = "0"
+        g_LineChanges = 1
+        Dim strBdy As String = "Hello"
+        EditTextBody(strBdy, "", "", "Logo", "", "Second line", 0, 0)
+        Assert.Contains("Logo" & vbCrLf & "Second line", strBdy)
+
+        g_LineChanges = 3
+        EditTextBody(strBdy, "", "", "", "Signature", "", 1, 1) ' forgets what an earlier click left
+        strBdy = "Hello there world"
+        EditTextBody(strBdy, "", "", "", "Signature", "", 1, 1)
+        Assert.StartsWith("Hello there world", strBdy)
+    End Sub
+
+    ''' <summary>A logo handed in by the cookies is written to the data folder and its checksum stored.</summary>
+    <Fact>
+    Public Sub CookieLogoIsWrittenWithItsChecksum()
+        Parameters.SetPrmtr("DsplyLogoLcns", "1")
+        Parameters.SetPrmtr("UseDsplyLogo", "1")
+        Parameters.SetPrmtr("DsplyLogo", "Mine.png")
+        Dim tpCstm As Type = GetType(Connect).Assembly.GetType("CysaNex.CollabAddin.modCstmPrmtrs")
+        tpCstm.GetField("g_Cookies", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, "Logo=" & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("123456789")) & "|;")
+        tpCstm.GetMethod("ReadCstmLogo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
+        Assert.Empty(lstMsgs)
+        Assert.Equal("123456789", File.ReadAllText(g_DataFolder & "\Mine.png"))
+        Assert.Equal("CBF43926", Parameters.GetPrmtr("DsplyLogoCRC")) ' CRC-32 of "123456789"
     End Sub
 
     <Fact>

@@ -8,8 +8,10 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 ''' The add-in's jobs as the Outlook host stand-in (stubs/OutlookHost) drives them: Connect connected
 ''' to the Outlook stand-in on a first start (machine-wide settings seeded as the installer leaves
 ''' them, a new user's empty settings folder), ribbon XML asked by ribbon id and its callbacks called
-''' by name. A timer answers the add-in's modal dialogs: it notes each one's text in lstMsgs and clicks
-''' the controls named in strAnswr (by name ending or text), or closes it.
+''' by name. A timer answers the add-in's modal dialogs: it notes each one's text in lstMsgs, types
+''' dctTyp's texts into the controls so named, and clicks the controls named in strAnswr (by name
+''' ending or text) once the tick is over, so that it also answers a dialog the click opens, or
+''' closes it.
 ''' </summary>
 Public Class ConnectTests
     Implements IDisposable
@@ -18,6 +20,7 @@ Public Class ConnectTests
     Private ReadOnly strCmmn As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Collaboration Addin"
     Private ReadOnly lstMsgs As New List(Of String)
     Private strAnswr() As String = {"OK"}
+    Private ReadOnly dctTyp As New Dictionary(Of String, String)
     Private WithEvents tmrDlg As New Timer With {.Interval = 200}
     Private ReadOnly oCnnct As New Connect
     Private oApp As Outlook.Application
@@ -51,11 +54,14 @@ Public Class ConnectTests
             frmOpen.Tag = "answered"
             Dim fld = frmOpen.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             lstMsgs.Add(If(fld IsNot Nothing, CStr(fld.GetValue(frmOpen)), frmOpen.Text & ": " & String.Join(" | ", Ctrls(frmOpen).OfType(Of Label).Select(Function(L) L.Text))))
+            For Each oCtrl As Control In Ctrls(frmOpen).Where(Function(C) dctTyp.ContainsKey(C.Name)).ToList()
+                oCtrl.Text = dctTyp(oCtrl.Name)
+            Next
             Dim blnClckd As Boolean = False
             For Each strWrd As String In strAnswr
                 Dim oCtrl As Control = Ctrls(frmOpen).FirstOrDefault(Function(C) C.Name.EndsWith(strWrd) OrElse C.Text.Replace("&", "") = strWrd)
                 If oCtrl Is Nothing OrElse frmOpen.IsDisposed Then Continue For
-                If TypeOf oCtrl Is RadioButton Then CType(oCtrl, RadioButton).Checked = True Else CType(oCtrl, Button).PerformClick() : blnClckd = True
+                If TypeOf oCtrl Is RadioButton Then CType(oCtrl, RadioButton).Checked = True Else frmOpen.BeginInvoke(New Action(AddressOf CType(oCtrl, Button).PerformClick)) : blnClckd = True
             Next
             If Not blnClckd AndAlso Not frmOpen.IsDisposed Then frmOpen.Close()
         Next
@@ -90,6 +96,13 @@ Public Class ConnectTests
         Assert.Equal(ParametersINI.g_IniFileName, strUsrIni)
         Assert.Equal(FileVersionInfo.GetVersionInfo(GetType(Connect).Assembly.Location).FileVersion, Parameters.GetPrmtr("Version"))
         Assert.Equal(6, g_OSVrsn)
+        ' a two-digit Windows version, as Windows 10's kernel32.dll carries
+        Dim strVrsn As String = GetType(Microsoft.VisualBasic.Strings).Assembly.Location
+        Assert.True(FileVersionInfo.GetVersionInfo(strVrsn).FileMajorPart >= 10)
+        File.Copy(strVrsn, Path.Combine(strRun, "c:", "windows", "system32", "kernel32.dll"), True)
+        Process.Start("cp", """" & strVrsn & """ """ & strRun & "/c:\windows\system32\kernel32.dll""").WaitForExit()
+        Connect("14", "Jane Doe")
+        Assert.Equal(FileVersionInfo.GetVersionInfo(strVrsn).FileMajorPart, g_OSVrsn)
         Assert.Equal("Jane Doe", g_objCurrentProfile.ProfilePrmtrName)
         Assert.False(g_RegMode)
         Assert.Contains(lstMsgs, Function(M) M.Contains("Unregistered mode"))
@@ -193,7 +206,9 @@ Public Class ConnectTests
         Try
             Dim oMl As Outlook.MailItem = NewItem(Outlook.OlItemType.olMailItem)
             strAnswr = {"optOneTmPrtcpntCd", "btnOK"}
+            dctTyp("txtMm1") = "Q&A's #2"
             CallBack("RbnBtnClck", "EmlHmGrp1Btn2Std", "2")
+            Assert.DoesNotContain(lstMsgs, Function(M) M.Contains("Message ID 8001"))
             Dim strCd As String = CStr(oMl.UserProperties("PC").Value)
             Assert.Matches("^\d{8}$", strCd)
             Assert.Contains("Web conference code " & strCd, oMl.Body)
@@ -258,6 +273,22 @@ Public Class ConnectTests
         Assert.StartsWith("Set up Profiles: ", lstMsgs.Last)
         Assert.Equal("Jane Doe", g_objCurrentProfile.ProfilePrmtrName)
         Assert.Contains("EmlHmGrp1Btn4Adm", oRbnUI.Invalidated)
+    End Sub
+
+    ''' <summary>A profile renamed to a name in use keeps its own name when the user cancels at the prompt.</summary>
+    <Fact>
+    Public Sub CancelledRenameKeepsTheProfile()
+        Connect("14", "Jane Doe")
+        Dim oOthr As clsProfile = g_objProfiles.getProfileTemplate
+        oOthr.ProfilePrmtrName = "John Roe"
+        g_objProfiles.addProfile(oOthr)
+        g_objProfiles.addProfile(g_objCurrentProfile)
+        g_objCurrentProfile.ProfilePrmtrName = "John Roe"
+        strAnswr = {"Cancel"}
+        g_objProfiles.updateProfile("Jane Doe", g_objCurrentProfile)
+        Assert.StartsWith("John Roe is already in use", lstMsgs.Last)
+        Assert.Same(g_objCurrentProfile, g_objProfiles.getProfileByName("Jane Doe"))
+        Assert.Contains("<ProfilePrmtrName>Jane Doe</ProfilePrmtrName>", File.ReadAllText(g_DataFolder & "\Profiles.xml"))
     End Sub
 
     <Fact>
