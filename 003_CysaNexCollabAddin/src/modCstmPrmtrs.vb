@@ -539,7 +539,6 @@ Module modCstmPrmtrs
                 strCRCString = Right(Hex(lngWork), 8)
                 'Update CRC in Parameters
                 SetPrmtr("DsplyLogoCRC", strCRCString)
-                fsd.Dispose()
             End If
         End If
 

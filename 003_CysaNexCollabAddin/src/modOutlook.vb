@@ -765,7 +765,6 @@ Partial Module modOutlook
             Parameters.GetPrmtr("CSPWebSite", g_LogoLink)
             Parameters.GetPrmtr("AltLogoTxt", g_LogoTxt)
         End If
-        FStream.Dispose()
         AreLogosValid = True
         simpleCrc = Nothing
     End Function

@@ -32,11 +32,8 @@ Public Class ConnectTests
         My.Computer.FileSystem.CopyDirectory(Path.Combine(strBin, "Collaboration Addin"), strCmmn, True)
         ' a new user: the per-user settings folder (ApplicationData) starts empty
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(strRun, "config"))
-        ' c:\windows\system32\kernel32.dll: MONO_IOMAP's path for the existence check, the literal name for the version reader
         Directory.CreateDirectory(Path.Combine(strRun, "c:", "windows", "system32"))
-        Dim strVrsn As String = Path.Combine(strBin, "WindowsVersion", "kernel32.dll")
-        File.Copy(strVrsn, Path.Combine(strRun, "c:", "windows", "system32", "kernel32.dll"))
-        Process.Start("cp", """" & strVrsn & """ """ & strRun & "/c:\windows\system32\kernel32.dll""").WaitForExit()
+        LayOutWindowsVersion(Path.Combine(strBin, "WindowsVersion", "kernel32.dll"))
         Environment.CurrentDirectory = strRun
         tmrDlg.Start()
     End Sub
@@ -46,6 +43,15 @@ Public Class ConnectTests
         Environment.CurrentDirectory = strOldDir
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
         Directory.Delete(strRun, True)
+    End Sub
+
+    ''' <summary>
+    ''' Puts a copy of strVrsn where the add-in reads c:\windows\system32\kernel32.dll's version: MONO_IOMAP's path
+    ''' for the existence check, the literal name for the version reader.
+    ''' </summary>
+    Private Sub LayOutWindowsVersion(ByVal strVrsn As String)
+        File.Copy(strVrsn, Path.Combine(strRun, "c:", "windows", "system32", "kernel32.dll"), True)
+        Process.Start("cp", """" & strVrsn & """ """ & strRun & "/c:\windows\system32\kernel32.dll""").WaitForExit()
     End Sub
 
     Private Sub tmrDlg_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrDlg.Tick
@@ -99,8 +105,7 @@ Public Class ConnectTests
         ' a two-digit Windows version, as Windows 10's kernel32.dll carries
         Dim strVrsn As String = GetType(Microsoft.VisualBasic.Strings).Assembly.Location
         Assert.True(FileVersionInfo.GetVersionInfo(strVrsn).FileMajorPart >= 10)
-        File.Copy(strVrsn, Path.Combine(strRun, "c:", "windows", "system32", "kernel32.dll"), True)
-        Process.Start("cp", """" & strVrsn & """ """ & strRun & "/c:\windows\system32\kernel32.dll""").WaitForExit()
+        LayOutWindowsVersion(strVrsn)
         Connect("14", "Jane Doe")
         Assert.Equal(FileVersionInfo.GetVersionInfo(strVrsn).FileMajorPart, g_OSVrsn)
         Assert.Equal("Jane Doe", g_objCurrentProfile.ProfilePrmtrName)

@@ -178,18 +178,23 @@ Public Class DialogTests
         Assert.Equal("http://localhost:18085", Parameters.GetPrmtr("HstNm"))
     End Sub
 
-    ''' <summary>The setup preview saves the typed value into the profile started with the program.</summary>
-    <Fact>
-    Public Sub SetupPreviewSavesProfile()
+    ''' <summary>Once the setup form (frmStUp) shows, lets a step run in it and presses its OK.</summary>
+    Private Shared Sub OnStUpShown(actn As Action(Of frmStUp))
         Dim tmr As New Timer With {.Interval = 300}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As frmStUp In Application.OpenForms.OfType(Of frmStUp).ToList()
                                      tmr.Stop()
-                                     frm.Panel1.Controls("CSPPrmtr0").Text = "5550000"
+                                     actn(frm)
                                      frm.btnOK.PerformClick()
                                  Next
                              End Sub
         tmr.Start()
+    End Sub
+
+    ''' <summary>The setup preview saves the typed value into the profile started with the program.</summary>
+    <Fact>
+    Public Sub SetupPreviewSavesProfile()
+        OnStUpShown(Sub(frm) frm.Panel1.Controls("CSPPrmtr0").Text = "5550000")
         HndlStUpBtn_Click()
         Assert.False(g_Cancel)
         Assert.Contains("<CSPPrmtr0>5550000</CSPPrmtr0>", File.ReadAllText(ParametersINI.g_DataFolder & "\Profiles.xml"))
@@ -220,18 +225,10 @@ Public Class DialogTests
         Dim strImg As String = ParametersINI.g_DataFolder & "\ca499x58.bmp"
         File.Move(strImg, strImg & ".away")
         Dim strShwn As String = Nothing
-        Dim tmr As New Timer With {.Interval = 300}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As frmStUp In Application.OpenForms.OfType(Of frmStUp).ToList()
-                                     tmr.Stop()
-                                     strShwn = frm.lblWlcm.Text
-                                     frm.btnOK.PerformClick()
-                                 Next
-                             End Sub
+        OnStUpShown(Sub(frm) strShwn = frm.lblWlcm.Text)
         Try
             g_Btn = 4
             ofrmCstmzBtns = New frmCstmzBtns
-            tmr.Start()
             RunDialog(ofrmCstmzBtns, Sub()
                                          ofrmCstmzBtns.txtWlcm.Text = "Welcome aboard"
                                          ofrmCstmzBtns.cmdWlcm.PerformClick()
