@@ -48,9 +48,7 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim ProductionInstallPrefix As String = String.Empty
-            Dim installedFlag As Integer = 0
-            Dim proc As New ProcessStartInfo
-            Dim Setup3 As Boolean = True
+            Dim IsAdmin As Boolean = True
 
             ' OSVersion reads like "6.1.7601.65536"; its major version, here 6, gates the
             ' administrator check below.
@@ -58,14 +56,14 @@ Public Class Form1
             strOSVersion = Split(strOSVersion, ".")(0)
             Dim intOSVersion As Integer = CInt(strOSVersion)
 
-            ' Below this major version Setup3 stays True, so the installer is started without the
+            ' Below this major version IsAdmin stays True, so the installer is started without the
             ' runas verb.
             If intOSVersion >= 6 Then
                 Dim identity = WindowsIdentity.GetCurrent()
                 Dim principal = New WindowsPrincipal(identity)
-                ' Setup3 is True when the current user is in the Administrators role; False later
+                ' IsAdmin is True when the current user is in the Administrators role; False later
                 ' makes the launch ask for elevation.
-                Setup3 = principal.IsInRole(WindowsBuiltInRole.Administrator)
+                IsAdmin = principal.IsInRole(WindowsBuiltInRole.Administrator)
             End If
 
             ' Any command-line argument at all turns on debug mode; the argument text itself is
@@ -141,13 +139,12 @@ Public Class Form1
 
             ' With UseShellExecute True, the runas verb raises the UAC elevation prompt; declining
             ' it makes Process.Start throw, which the inner Catch reports.
-            If Setup3 = False Then
+            If IsAdmin = False Then
                 psi.Verb = "runas"
             End If
 
             Try
-                Dim setup As Process
-                setup = System.Diagnostics.Process.Start(psi)
+                System.Diagnostics.Process.Start(psi)
             Catch
                 MsgBox("The Installation is being aborted.", MsgBoxStyle.Critical, "Collaboration Addin Install")
                 End
@@ -160,7 +157,7 @@ Public Class Form1
 
 
         ' The watch starts once the installer is started, first checking after 250 ms.
-        Phase = 0
+        Phase = Phases.NotStarted
         Tmr = New System.Timers.Timer
         Tmr.Interval = QuarterSecond
         Tmr.Start()
@@ -177,7 +174,7 @@ Public Class Form1
             Static TimeSpent As Integer = 0
             Static ISProcessId As Integer = 0
             Static MySetupProcId As Integer = 0
-            Static BuncheCount As Integer = 0
+            Static GraceCount As Integer = 0
 
             Dim allProc As Process()
             ' The current interval is added, so ticks after the interval drops to 100 count 100 ms
@@ -189,7 +186,7 @@ Public Class Form1
             End If
             Select Case Phase
                 Case Phases.NotStarted
-                    BuncheCount = 0
+                    GraceCount = 0
                     ' getting the first part
                     allProc = Process.GetProcesses
                     For Each p In allProc
@@ -262,14 +259,14 @@ Public Class Form1
                     Next
                     If Phase = Phases.Complete Then
                         If DbgMode Then
-                            My.Computer.FileSystem.WriteAllText("C:\Temp\GardaRenTest.txt", "7 Not found by title or pid, Time Spent=" + CStr(TimeSpent) + " Count =" + CStr(BuncheCount) + ControlChars.CrLf, True)
+                            My.Computer.FileSystem.WriteAllText("C:\Temp\GardaRenTest.txt", "7 Not found by title or pid, Time Spent=" + CStr(TimeSpent) + " Count =" + CStr(GraceCount) + ControlChars.CrLf, True)
                         End If
                         ' The first miss gets one more tick as a grace period; a second miss
                         ' leaves Complete set and shortens the interval to 100 ms for the final
-                        ' tick. BuncheCount is reset only in NotStarted.
-                        If BuncheCount < 1 Then
+                        ' tick. GraceCount is reset only in NotStarted.
+                        If GraceCount < 1 Then
                             Phase = Phases.InBetween
-                            BuncheCount = 1
+                            GraceCount = 1
                         Else
                             Tmr.Interval = 100
                         End If
