@@ -135,7 +135,7 @@ Public Class Connect : Implements IDTExtensibility2
                 UninitHandler()
             End If
         Catch e As Exception
-            MsgBoxMsg("Message ID 0001 - Collaboration Addin could not load," & Environment.NewLine & e.ToString, 16)
+            MsgBoxMsg("Message ID 0001 - Collaboration Addin could not load," & Environment.NewLine & e.ToString, MsgBoxStyle.Critical)
             UninitHandler() '023a 111 was uncommented 3/29/14
         End Try
 
@@ -265,7 +265,7 @@ Public Class Connect : Implements IDTExtensibility2
         Try
             g_Ribbon = ribbonUI
         Catch e As Exception
-            MsgBoxMsg("Ribbon_OnLoad failed." & Environment.NewLine & e.ToString, 16)
+            MsgBoxMsg("Ribbon_OnLoad failed." & Environment.NewLine & e.ToString, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -283,7 +283,7 @@ Public Class Connect : Implements IDTExtensibility2
         Try
             GetCustomUI = GetRibbonXML(ribbonId)
         Catch e As Exception
-            MsgBoxMsg("Message ID 0027; Error Creating the Ribbon, " & Environment.NewLine & e.ToString, 16)
+            MsgBoxMsg("Message ID 0027; Error Creating the Ribbon, " & Environment.NewLine & e.ToString, MsgBoxStyle.Critical)
         End Try
         Exit Function
     End Function
@@ -356,7 +356,7 @@ Public Class Connect : Implements IDTExtensibility2
             End If
 
         Catch a As Exception
-            MsgBoxMsg("ShowButton Failed," & Environment.NewLine & a.ToString, 16)
+            MsgBoxMsg("ShowButton Failed," & Environment.NewLine & a.ToString, MsgBoxStyle.Critical)
             Return False
         End Try
 
@@ -432,7 +432,7 @@ Public Class Connect : Implements IDTExtensibility2
             Bmp = New System.Drawing.Bitmap(Replace(sFilename, "\", System.IO.Path.DirectorySeparatorChar))
 
         Catch e As Exception
-            MsgBoxMsg("Message ID 0026; Error loading image " & sFilename & Environment.NewLine & e.ToString, 16)
+            MsgBoxMsg("Message ID 0026; Error loading image " & sFilename & Environment.NewLine & e.ToString, MsgBoxStyle.Critical)
         End Try
         Return Bmp
     End Function
@@ -490,7 +490,7 @@ Public Class Connect : Implements IDTExtensibility2
             HndlBtnClck(CInt(Btn.Tag), wdDoc, "") 'Hndl the active item.
 
         Catch e As Exception
-            MsgBoxMsg("Message ID 0001 - Button Not Handled: " & Environment.NewLine & e.ToString, 16)
+            MsgBoxMsg("Message ID 0001 - Button Not Handled: " & Environment.NewLine & e.ToString, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -543,7 +543,7 @@ Public Class Connect : Implements IDTExtensibility2
             g_Ribbon.InvalidateControl(DrpDwn.Id)
 
         Catch e As Exception
-            MsgBoxMsg("Message ID 0028; Error in Drop Down Click " & Environment.NewLine & e.ToString, 16)
+            MsgBoxMsg("Message ID 0028; Error in Drop Down Click " & Environment.NewLine & e.ToString, MsgBoxStyle.Critical)
         End Try
     End Sub
     ''' <summary>
@@ -579,8 +579,7 @@ Public Class Connect : Implements IDTExtensibility2
 
         ' IDs stay unique per control and index. Example: control "DrpPrf" at index 2 gives
         ' "DrpPrfMgr2", and at index 0 gives "DrpPrfEdit0".
-        Dim IdStr2 As String = control.Id & IdStr1 & index
-        Return IdStr2
+        Return control.Id & IdStr1 & index
     End Function
 
 

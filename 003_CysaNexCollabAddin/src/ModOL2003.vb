@@ -59,17 +59,17 @@ Module ModOL2003
 
         'Note: StaticTxt3 is used for Button 6: Signature Button
         'Note: StaticTxt4 and StaticTxt5 are used for Button 2
-        If CStr(BodyTxt3) = String.Empty Then BodyTxt3 = " "
+        If BodyTxt3 = String.Empty Then BodyTxt3 = " "
         ' A blank Static becomes a single space, and the Trim tests and the trimmed Replace targets
         ' below treat that space as having no remembered text.
-        If CStr(BodyTxt4) = String.Empty Then BodyTxt4 = " "
-        If CStr(BodyTxt5) = String.Empty Then BodyTxt5 = " "
+        If BodyTxt4 = String.Empty Then BodyTxt4 = " "
+        If BodyTxt5 = String.Empty Then BodyTxt5 = " "
 
         'Set Buttons to a empty space if its an empty string 
-        If CStr(BodyTxt1(BtnIndx)) = String.Empty Then BodyTxt1(BtnIndx) = " "
+        If BodyTxt1(BtnIndx) = String.Empty Then BodyTxt1(BtnIndx) = " "
         ' Only the clicked button's slots are defaulted, so other buttons' remembered lines are
         ' left as they are.
-        If CStr(BodyTxt2(BtnIndx)) = String.Empty Then BodyTxt2(BtnIndx) = " "
+        If BodyTxt2(BtnIndx) = String.Empty Then BodyTxt2(BtnIndx) = " "
 
         'Parsing logic to strip out " < " and " > " from the e-mail address so that an incorrect mailto link is not created.
         'Strip out "<" from the body
@@ -104,7 +104,7 @@ Module ModOL2003
         Else
             ' With no logo text in line-changes mode, a temporary flag line stands in as the
             ' anchor. It is stripped again before the routine returns.
-            If g_LineChanges = 1 Then
+            If g_LineChanges = g_ADD Then
                 'Only applies in line changes mode
                 'Add the "Hold My Place" flag
                 LogoTxt = "RemoveThisFlag"
@@ -136,7 +136,7 @@ Module ModOL2003
         Dim RstVar As String
 
         'Only applies if Line Change is used
-        If Not (Trim(ThisL1) = "") And g_LineChanges = 1 Then
+        If Not (Trim(ThisL1) = "") And g_LineChanges = g_ADD Then
             ' If this button's previous line is still in the body, it is swapped for the new one,
             ' so repeated clicks do not pile up lines.
             If Not (Trim(BodyTxt1(BtnIndx)) = "") And Not InStr(HoldBdy, BodyTxt1(BtnIndx)) = 0 Then
@@ -156,7 +156,7 @@ Module ModOL2003
         End If
 
         'Only applies if Line Change is used
-        If Not (Trim(ThisL2) = "") And g_LineChanges = 1 Then
+        If Not (Trim(ThisL2) = "") And g_LineChanges = g_ADD Then
             If Not (Trim(BodyTxt2(BtnIndx)) = "") And Not InStr(HoldBdy, BodyTxt2(BtnIndx)) = 0 Then
                 HoldBdy = Replace(HoldBdy, BodyTxt2(BtnIndx), ThisL2)
             ElseIf NumericOnly(CBButtonArray(16, BtnIndx)) = 0 Then
@@ -169,24 +169,24 @@ Module ModOL2003
         End If
 
         'If the current button is the Signature Button or Button 2 in line changes mode, save the text to the static variables
-        If ThsBtnTyp = 1 And g_LineChanges = 1 Then
+        If ThsBtnTyp = 1 And g_LineChanges = g_ADD Then
             ' In line-changes mode the signature text is recorded with its CRLF, so replace or
             ' clear mode can later match the exact inserted line.
             BodyTxt3 = ThisL1 & vbCrLf
         End If
         ' Button 2 records both of its lines the same way.
-        If ThsBtnTyp = 2 And g_LineChanges = 1 Then
+        If ThsBtnTyp = 2 And g_LineChanges = g_ADD Then
             BodyTxt4 = ThisL1 & vbCrLf
             BodyTxt5 = ThisL2 & vbCrLf
         End If
 
         'Procedure Clears or replaces the Body Text of the Signature Button and Button 2
-        If Not g_LineChanges = 1 Then
+        If Not g_LineChanges = g_ADD Then
 
             ' Mode 2 swaps the saved signature line for the new one and remembers the new one. Any
             ' other non-1 mode deletes it and empties the copy.
             If ThsBtnTyp = 1 Then
-                If g_LineChanges = 2 Then
+                If g_LineChanges = g_CHANGE Then
                     HoldBdy = Replace(HoldBdy, Trim(BodyTxt3), ThisL1 & vbCrLf)
                     BodyTxt3 = ThisL1 & vbCrLf
                 Else
@@ -197,7 +197,7 @@ Module ModOL2003
 
             ' The same replace-or-clear logic for Button 2, applied to both of its lines.
             If ThsBtnTyp = 2 Then
-                If g_LineChanges = 2 Then
+                If g_LineChanges = g_CHANGE Then
                     HoldBdy = Replace(HoldBdy, Trim(BodyTxt4), ThisL1 & vbCrLf)
                     HoldBdy = Replace(HoldBdy, Trim(BodyTxt5), ThisL2 & vbCrLf)
                     BodyTxt4 = ThisL1 & vbCrLf
@@ -256,8 +256,8 @@ Module ModOL2003
         ' MsgTxt holds the tail of the body from the closing body tag on, so new markup can be
         ' spliced in before it.
         Dim MsgTxt As String           'Body text from the closing body tag on
-        Dim AltMsgTxt As String        'Name of the Service Provider
-        Dim MsgFntTxt As String        'Indicates if Private Label Version
+        Dim CSPVar As String        'Name of the Service Provider
+        Dim PrvtLbl As String        'Indicates if Private Label Version
         Dim AttchLoc As String         'Place holder where the button text is inserted
 
         ' Used for add Logo to body as a Link
@@ -340,8 +340,8 @@ Module ModOL2003
         End If
 
         'Find Location and insert the message information
-        AltMsgTxt = String.Empty
-        MsgFntTxt = String.Empty
+        CSPVar = String.Empty
+        PrvtLbl = String.Empty
         ' The HOLD=BELOW marker is written only in the provider and PrvtLbl branch. In the other
         ' branch the body is put back together unchanged.
         If InStr(HoldBdy, "<!--==START=MESSAGE==-->") = 0 And Not ThisMessage = "" Then
@@ -349,9 +349,9 @@ Module ModOL2003
             MsgLoc = InStr(HoldBdy, "</BODY>")
             MsgTxt = Mid(HoldBdy, MsgLoc)
             HoldBdy = Left(HoldBdy, MsgLoc - 1)
-            Call GetPrmtr("CSPName", AltMsgTxt)
-            Call GetPrmtr("PrvtLbl", MsgFntTxt)
-            If AltMsgTxt = "RENRAVEL Technologies, Inc." And MsgFntTxt = "1" Then
+            Call GetPrmtr("CSPName", CSPVar)
+            Call GetPrmtr("PrvtLbl", PrvtLbl)
+            If CSPVar = "RENRAVEL Technologies, Inc." And PrvtLbl = "1" Then
                 'Add Space Between Logo and Signature.
                 HoldBdy = HoldBdy & vbCrLf & "<BR CLEAR=LEFT><!--==HOLD=BELOW==-->" & MsgTxt
             Else
@@ -360,7 +360,7 @@ Module ModOL2003
         End If
 
         'Find Location to replace the text button information
-        If InStr(HoldBdy, "<!--==BTN" & BtnIndx & "==-->") = 0 And g_LineChanges = 1 Then
+        If InStr(HoldBdy, "<!--==BTN" & BtnIndx & "==-->") = 0 And g_LineChanges = g_ADD Then
             'If the button text to be inserted after is not empty then add it
             If Not StrtHTML1 = "" Then
                 If NumericOnly(CBButtonArray(14, BtnIndx)) = 0 Then
@@ -405,24 +405,24 @@ Module ModOL2003
                 End If
             Else
                 'If we are in the "Clear the Canvas" mode (no pre-defined buttons) we replace the previously existing Signature - Template Text, Link, and Remembered Text and Link, Button 2 - Template Text, Link, and Remembered Text and Link.
-                If ThsBtnTyp = 1 And g_LineChanges = 2 Then
+                If ThsBtnTyp = 1 And g_LineChanges = g_CHANGE Then
                     ' Mode 2 replaces the saved signature HTML with the new HTML and remembers the
                     ' new HTML.
                     HoldBdy = Replace(HoldBdy, HTMLTrgtBtnSv, StrtHTML1)
                     HTMLTrgtBtnSv = StrtHTML1
-                ElseIf ThsBtnTyp = 1 And g_LineChanges = 3 Then
+                ElseIf ThsBtnTyp = 1 And g_LineChanges = g_DELETE Then
                     ' Mode 3 removes the saved HTML and this button's BTN marker, then forgets the
                     ' saved text.
                     HoldBdy = Replace(HoldBdy, HTMLTrgtBtnSv, "")
                     HoldBdy = Replace(HoldBdy, "<!--==BTN" & BtnIndx & "==-->", "")
                     HTMLTrgtBtnSv = ""
-                ElseIf ThsBtnTyp = 2 And g_LineChanges = 2 Then
+                ElseIf ThsBtnTyp = 2 And g_LineChanges = g_CHANGE Then
                     ' Button 2 replaces both of its lines and keeps both new versions.
                     HoldBdy = Replace(HoldBdy, HTMLTrgtBtnSv2, StrtHTML1)
                     HTMLTrgtBtnSv2 = StrtHTML1
                     HoldBdy = Replace(HoldBdy, HTMLTrgtBtnSv4, StrtHTML2)
                     HTMLTrgtBtnSv4 = StrtHTML2
-                ElseIf ThsBtnTyp = 2 And g_LineChanges = 3 Then
+                ElseIf ThsBtnTyp = 2 And g_LineChanges = g_DELETE Then
                     ' Button 2 clearing removes both saved lines and its marker.
                     HoldBdy = Replace(HoldBdy, HTMLTrgtBtnSv2, "")
                     HTMLTrgtBtnSv2 = ""
@@ -513,7 +513,7 @@ Module ModOL2003
             Else
                 getReference = CInt(ThsMail.UserProperties("Indx").Value)
             End If
-            Call EmlStrt(DirectCast(ThsInspctr.CurrentItem, Outlk.MailItem))
+            Call EmlStrt(ThsMail)
             ThsMail = Nothing
         End If
 

@@ -28,14 +28,12 @@ Friend Class OutAddin
         Dim VInfo As FileVersionInfo
         Dim FV As String
         Dim FVSbstr As String
-        Dim fVersion As Integer
 
         VInfo = FileVersionInfo.GetVersionInfo("c:\windows\system32\kernel32.dll")
         FV = VInfo.FileVersion
         FVSbstr = Split(FV, ".")(0)
-        fVersion = CInt(FVSbstr)
 
-        OSVersion = fVersion
+        OSVersion = CInt(FVSbstr)
 
     End Function
 
@@ -117,7 +115,7 @@ Cmdbar_Delete:
     ''' </summary>
     Friend Sub InitHandler(ByVal oApp As Outlook.Application)
 
-        Dim PltrNm As String
+        Dim CntrlBtnVlu As String
         Dim ActvtnMsg As Boolean
         Dim S_Dt As String
         Dim CspName As String
@@ -128,7 +126,7 @@ Cmdbar_Delete:
 
         S_Dt = ""
         StpVer = ""
-        PltrNm = ""
+        CntrlBtnVlu = ""
         CspName = ""
 
         ' When no INI path is found, a fresh INI file is initialised; startup stops with message
@@ -303,11 +301,11 @@ Cmdbar_Delete:
         If Trim$(g_OECmdBrNm) = "" Then  g_OECmdBrNm = "Menu Bar"
         Call Parameters.GetPrmtr("WECmdBrNm", g_WECmdBrNm)
         If Trim$(g_WECmdBrNm) = "" Then g_WECmdBrNm = "Menu Bar"
-        Call Parameters.GetPrmtr("CntrlBtn", PltrNm)
+        Call Parameters.GetPrmtr("CntrlBtn", CntrlBtnVlu)
 
         ' CntrlBtn "0" or blank means separate buttons; any other value means one control button,
         ' the same choice DeleteWordMailCB follows.
-        If Trim$(PltrNm) = "0" Or Trim$(PltrNm) = "" Then
+        If Trim$(CntrlBtnVlu) = "0" Or Trim$(CntrlBtnVlu) = "" Then
             g_CntrlBtn = False
         Else
             g_CntrlBtn = True

@@ -63,7 +63,7 @@ Friend Class frmAdminSetup
 
         'Get the selected Profile
         g_objCurrentProfile = g_objProfiles.getProfileByIndex(lstAdminList.SelectedIndex)
-        g_objCurrentProfile.Action = 2
+        g_objCurrentProfile.Action = clsProfile.ProfileAction.Update
         CSPSetUp()
         LoadAdminList()
     End Sub
@@ -77,10 +77,8 @@ Friend Class frmAdminSetup
         lstAdminList.Items.Clear()
         Dim lstProfiles As IList = g_objProfiles.getProfileNameList
 
-        Dim profileName As String
         For Each itemName As String In lstProfiles
-            profileName = itemName
-            lstAdminList.Items.Add(profileName)
+            lstAdminList.Items.Add(itemName)
         Next
         lstAdminList.EndUpdate()
     End Sub
@@ -98,7 +96,7 @@ Friend Class frmAdminSetup
     Private Sub BtnNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNew.Click
         'Get a new Profile template
         g_objCurrentProfile = g_objProfiles.getProfileTemplate()
-        g_objCurrentProfile.Action = 0
+        g_objCurrentProfile.Action = clsProfile.ProfileAction.Add
         CSPSetUp()
         LoadAdminList()
     End Sub

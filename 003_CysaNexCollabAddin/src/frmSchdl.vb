@@ -22,20 +22,20 @@ Friend Class frmSchdl
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         ' On False the reminder text is invalid and the dialog stays open.
         If onSchdlcmdOKClick() Then
-            If cmdOK.Tag.ToString = "REPLACE" Then g_LineChanges = 2
+            If cmdOK.Tag.ToString = "REPLACE" Then g_LineChanges = g_CHANGE
             g_objSchdl.Unld = False
             Me.Hide()
         End If
     End Sub
 
     Private Sub cmdCncl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCncl.Click
-        g_LineChanges = 0
+        g_LineChanges = g_NONE
         g_objSchdl.Unld = (cmdCncl.Tag.ToString = "CANCEL")
         Me.Hide()
     End Sub
 
     Private Sub cmdRmv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRmv.Click
-        g_LineChanges = 3
+        g_LineChanges = g_DELETE
         g_objSchdl.Unld = True
         Me.Hide()
     End Sub

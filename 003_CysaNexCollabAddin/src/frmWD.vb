@@ -46,7 +46,7 @@ Friend Class frmWD
     End Sub
 
     Private Sub btnCncl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCncl.Click
-        g_LineChanges = 0
+        g_LineChanges = g_NONE
         g_objWD.Unld = (btnCncl.Tag.ToString = "CANCEL")
         Me.Close()
     End Sub
@@ -54,7 +54,7 @@ Friend Class frmWD
     Private Sub btnRmv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRmv.Click
         If Trim(g_objWD.OTPrtcpntCd) <> "" Then DoRemoveAllocatedConference()
         g_objWD.Unld = True
-        g_LineChanges = 3
+        g_LineChanges = g_DELETE
         Me.Close()
     End Sub
 End Class

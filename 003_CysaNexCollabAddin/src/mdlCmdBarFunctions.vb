@@ -530,9 +530,9 @@ CleanUp:
             ' When WrdHndl is 0, row 0 of g_WndwIndx keeps the type-1 button and row 1 the type-2
             ' button for window slot MlItmIndx. Other types are not recorded there.
             If WrdHndl = 0 And ThsBtnTyp = 1 Then
-                g_WndwIndx(0, MlItmIndx) = MyCBBc.InstanceId
+                g_WndwIndx(g_SchdlIndx, MlItmIndx) = MyCBBc.InstanceId
             ElseIf WrdHndl = 0 And ThsBtnTyp = 2 Then
-                g_WndwIndx(1, MlItmIndx) = MyCBBc.InstanceId
+                g_WndwIndx(g_WDIndx, MlItmIndx) = MyCBBc.InstanceId
             End If
 
             ' With WrdHndl 0, each button's InstanceId goes into column BtnIndx. Otherwise only

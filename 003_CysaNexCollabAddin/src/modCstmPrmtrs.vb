@@ -276,7 +276,7 @@ Module modCstmPrmtrs
                 ' Without a closing "|", the pairs already read stay applied, the rest of this
                 ' button's text is dropped, and a warning is shown.
                 If DlmPos = 0 Then
-                    MsgBoxMsg("Message ID 5000 - No value for Button " & Btn & ", Name " & Nm, 48)
+                    MsgBoxMsg("Message ID 5000 - No value for Button " & Btn & ", Name " & Nm, MsgBoxStyle.Exclamation)
                     Exit While
                 End If
                 NvLn = DlmPos - Pos
@@ -402,7 +402,7 @@ Module modCstmPrmtrs
             DlmPos = 0
             DlmPos = InStr(Pos, ThisString, "|")
             If DlmPos = 0 Then
-                MsgBoxMsg("Message ID 5001 - No value for Parameter Name " & Nm, 16)
+                MsgBoxMsg("Message ID 5001 - No value for Parameter Name " & Nm, MsgBoxStyle.Critical)
                 Exit While
             End If
             NvLn = DlmPos - Pos
@@ -420,7 +420,7 @@ Module modCstmPrmtrs
             Else
                 'Must be a new parameter.  Other than that, the parameter name was not
                 '   found.  This should not be happening.
-                MsgBoxMsg("Message ID 5002 - Invalid Parameter Name " & Nm & ". The parameter has not been updated.", 16)
+                MsgBoxMsg("Message ID 5002 - Invalid Parameter Name " & Nm & ". The parameter has not been updated.", MsgBoxStyle.Critical)
                 ' An unknown name is reported and skipped, and the walk carries on with the next
                 ' pair because Pos already points past the "|".
                 Continue While
@@ -692,7 +692,7 @@ ExitRoutine:
         Catch ex As Exception
             ' On failure the user sees the full exception text, and g_Cookies is cleared so no
             ' stale cookie text is read afterwards.
-            MsgBoxMsg("ERROR REQUESTING COOKIES" & vbCrLf & ex.ToString, 16)
+            MsgBoxMsg("ERROR REQUESTING COOKIES" & vbCrLf & ex.ToString, MsgBoxStyle.Critical)
             g_Cookies = ""
         End Try
 
@@ -745,7 +745,7 @@ ExitRoutine:
         Else
             MsgBoxMsg("Message ID 5003 - Invalid Name for Button " & Btn & ", Name " & _
                 BtnNm & ", and Value " & BtnVlu & _
-                ". The button has not been updated.", 16)
+                ". The button has not been updated.", MsgBoxStyle.Critical)
         End If
 
     End Sub

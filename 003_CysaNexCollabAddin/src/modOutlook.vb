@@ -118,7 +118,6 @@ Partial Module modOutlook
         Dim strGrpId As String = ""
         Dim strTmpGrpXml As String = "", strOptnCptn As String = "", strCstmTbLbl As String = ""
         Dim strAutoScale As String, strOLNM As String
-        Dim sReturn As String = ""
         'Custom[Item] file should replace standard when an instance of Outlook item found
         ' This esures that only one Item of that type appears in explorer
         Const CallBack As String = "Ribbon_OnLoad"
@@ -275,8 +274,7 @@ Partial Module modOutlook
         ' On version 12 and below strAutoScale is already empty, so this strip only affects
         ' autoScale attributes that came in from a custom ribbon file.
         If g_OLVrsn <= 12 Then strTmpRbn = Replace(strTmpRbn, "autoScale=" + ControlChars.Quote + "true" + ControlChars.Quote, "")
-        sReturn = strTmpRbn
-        Return sReturn
+        Return strTmpRbn
     End Function
     ''' <summary>
     ''' Builds up to three group elements for one tab. The parameter named by strTab is a bit mask:
@@ -332,7 +330,6 @@ Partial Module modOutlook
     ''' RgstrBtnVsbl callback, closes any non-empty list.
     ''' </summary>
     Public Function GetBtns(ByVal Msk As Integer, ByVal BtnId As String) As String
-        Dim sretVal As String
         Dim strBtns As String = ""
         Dim jCount As Integer
         Dim strPdId As String = ""
@@ -357,8 +354,7 @@ Partial Module modOutlook
             strBtns += " onAction=" + ControlChars.Quote + "RbnBtnRgstrClck" + ControlChars.Quote + " />"
         End If
 
-        sretVal = strBtns
-        Return sretVal
+        Return strBtns
     End Function
     ''' <summary>
     ''' Returns one button element. The ID joins the group ID, the column index and Std, for example
@@ -383,7 +379,7 @@ Partial Module modOutlook
         'The CB button has been clicked.  Decide which path to take: custom, startup or
         'normal.  For a normal button, add the button text to the current email or appointment.
         '==============================================================================
-        Dim strBdyFrmt As Integer, Action As Integer
+        Dim BdyFrmt As Integer, ThsHndl As Integer
         Dim strCSPName As String, strBdy As String, strAltBdy As String, strDsplyTxt As String, strDefaultLoc As String
         Dim MLIndx As Integer
         Dim MyOL_f As AppointmentItem = Nothing
@@ -392,7 +388,7 @@ Partial Module modOutlook
         strBdy = ""
         Dim MyUserProperties As UserProperty
         Dim MyWordDoc As Document
-        Dim strUnused1 As String, strLogoTxt As String, strAltMsgLng As String, strUnused2 As String
+        Dim strLogoTxt As String, strAltMsgLng As String
         Dim strSprtr As String, strLogoImg As String, strDsplyImg As String, strDsplyLnk As String
         Dim strLogoLink As String = ""
         strLogoImg = ""
@@ -404,11 +400,9 @@ Partial Module modOutlook
         strCSPName = ""
         MyUserProperties = Nothing
         MyWordDoc = Nothing
-        strUnused2 = ""
         strAltBdy = ""
         strDsplyTxt = ""
         strDefaultLoc = ""
-        strUnused1 = ""
         Dim UseWord As Boolean = False
         objMyWord = Nothing
         ' Static: these values survive between calls and are shared by all items. They hold the
@@ -432,13 +426,13 @@ Partial Module modOutlook
                 End If
             Case Else         '1=schedule, 2=WebDial or normal
                 BtnStrt(BtnIndx, InstncID)
-                g_LineChanges = 1
+                g_LineChanges = g_ADD
                 ' Version 12 and above always edits through the Word editor. Older versions use it
                 ' only for a Word-mail inspector holding a MailItem, and any failure while reading
                 ' the item falls back to non-Word editing.
                 If g_OLVrsn >= 12 Then
                     UseWord = True
-                    Action = 0
+                    ThsHndl = 0
                 ElseIf m_olInspector.IsWordMail Then
                     Try
                         If TypeOf m_olInspector.CurrentItem Is MailItem Then UseWord = True
@@ -469,9 +463,9 @@ Partial Module modOutlook
                 strDefaultLoc = ParametersINI.CBButtonArray(19, BtnIndx)
                 ' Only the active inspector's item is edited. Any item other than an appointment
                 ' or a mail does nothing after BtnStrt.
-                If TypeOf CType(m_oApp.ActiveInspector, Inspector).CurrentItem Is AppointmentItem Then
+                If TypeOf m_oApp.ActiveInspector.CurrentItem Is AppointmentItem Then
                     'create appointment
-                    MyOL_f = CType(m_oApp.ActiveInspector, Inspector).CurrentItem
+                    MyOL_f = m_oApp.ActiveInspector.CurrentItem
                     ' Tags the appointment once with a CSP text property holding the CSPName
                     ' parameter. A property that already exists is left unchanged.
                     If MyOL_f.UserProperties("CSP") Is Nothing Then
@@ -486,7 +480,7 @@ Partial Module modOutlook
                     End Select
                     ' Placeholders are filled using Environment.NewLine breaks on both the Word
                     ' path and the plain Body path.
-                    If g_LineChanges <> 0 Then
+                    If g_LineChanges <> g_NONE Then
                         strAltBdy = RplcVrbls(strAltBdy, "Text")
                         strDsplyTxt = RplcVrbls(strDsplyTxt, "Text")
                         strDefaultLoc = RplcVrbls(strDefaultLoc, "Text")
@@ -497,58 +491,58 @@ Partial Module modOutlook
                             ' edited by EditTextBody and written back.
                             If MyWordDoc Is Nothing Then
                                 'no Word, process body text
-                                strBdy = CType(MyOL_f, AppointmentItem).Body
+                                strBdy = MyOL_f.Body
                                 EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(13, BtnIndx), BtnIndx)
-                                CType(MyOL_f, AppointmentItem).Body = strBdy
+                                MyOL_f.Body = strBdy
                             Else
                                 ' The final argument 1 marks the appointment case; the mail call
                                 ' below passes 0.
-                                EditWordBody(MyWordDoc, strBdyFrmt, BtnIndx, strSprtr, strAltBdy, strDsplyTxt, strLogoImg, strLogoLink, strLogoTxt, strDsplyImg, strAltMsgLng, strDsplyLnk, ParametersINI.CBButtonArray(13, BtnIndx), 1)
+                                EditWordBody(MyWordDoc, BdyFrmt, BtnIndx, strSprtr, strAltBdy, strDsplyTxt, strLogoImg, strLogoLink, strLogoTxt, strDsplyImg, strAltMsgLng, strDsplyLnk, ParametersINI.CBButtonArray(13, BtnIndx), 1)
                             End If
                         Else
-                            strBdy = CType(MyOL_f, AppointmentItem).Body
+                            strBdy = MyOL_f.Body
                             EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(13, BtnIndx), BtnIndx)
-                            CType(MyOL_f, AppointmentItem).Body = strBdy
+                            MyOL_f.Body = strBdy
                         End If
                         ' Example of an add: Location "Room 5" with default "Bridge 42" gives
                         ' "Room 5 | Bridge 42", and a blank location becomes just "Bridge 42".
                         ' Nothing is added when the text is already present, compared
                         ' case-insensitively.
-                        If g_LineChanges = 1 Then
+                        If g_LineChanges = g_ADD Then
                             'put changes into location box
-                            If InStr(CType(MyOL_f, AppointmentItem).Location, strDefaultLoc, CompareMethod.Text) = 0 Then
-                                If Trim(CType(MyOL_f, AppointmentItem).Location) = "" Then
-                                    CType(MyOL_f, AppointmentItem).Location = strDefaultLoc
+                            If InStr(MyOL_f.Location, strDefaultLoc, CompareMethod.Text) = 0 Then
+                                If Trim(MyOL_f.Location) = "" Then
+                                    MyOL_f.Location = strDefaultLoc
                                 Else
-                                    CType(MyOL_f, AppointmentItem).Location = Trim(CType(MyOL_f, AppointmentItem).Location) + " | " + strDefaultLoc
+                                    MyOL_f.Location = Trim(MyOL_f.Location) + " | " + strDefaultLoc
                                 End If
                                 ' Only WebDial additions are remembered in strChngsLoc. A later
                                 ' change (2) replaces that text with the new default, and a delete
                                 ' (3) removes it.
                                 If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then strChngsLoc = strDefaultLoc
                             End If
-                        ElseIf g_LineChanges = 2 Then
-                            CType(MyOL_f, AppointmentItem).Location = Replace(CType(MyOL_f, AppointmentItem).Location, strChngsLoc, strDefaultLoc)
+                        ElseIf g_LineChanges = g_CHANGE Then
+                            MyOL_f.Location = Replace(MyOL_f.Location, strChngsLoc, strDefaultLoc)
                             strChngsLoc = strDefaultLoc
-                        ElseIf g_LineChanges = 3 Then
-                            CType(MyOL_f, AppointmentItem).Location = Replace(CType(MyOL_f, AppointmentItem).Location, strChngsLoc, "")
+                        ElseIf g_LineChanges = g_DELETE Then
+                            MyOL_f.Location = Replace(MyOL_f.Location, strChngsLoc, "")
                             strChngsLoc = ""
                         End If
                     End If
-                ElseIf TypeOf CType(m_oApp.ActiveInspector, Inspector).CurrentItem Is MailItem Then
+                ElseIf TypeOf m_oApp.ActiveInspector.CurrentItem Is MailItem Then
                     'create email
-                    MyEmail_f = CType(m_oApp.ActiveInspector, Inspector).CurrentItem
+                    MyEmail_f = m_oApp.ActiveInspector.CurrentItem
                     ' BodyFormat decides between the Body and HTMLBody paths when no Word document
                     ' is available.
-                    strBdyFrmt = MyEmail_f.BodyFormat
+                    BdyFrmt = MyEmail_f.BodyFormat
                     Select Case CInt(ParametersINI.CBButtonArray(13, BtnIndx))
                         Case 1
                             ' For schedule buttons, the location recorded becomes the schedule's
                             ' own location rather than row 19, when the schedule is this item's.
-                            DoSchdl(MyEmail_f, InstncID, Action, True, BtnIndx)
+                            DoSchdl(MyEmail_f, InstncID, ThsHndl, True, BtnIndx)
                             If g_objSchdl IsNot Nothing AndAlso g_objSchdl.BtnInstncId = InstncID Then strDefaultLoc = g_objSchdl.Lctn : AddProperty("Sched")
                         Case 2
-                            DoWD(InstncID, Action, True, BtnIndx)
+                            DoWD(InstncID, ThsHndl, True, BtnIndx)
                             If g_objWD IsNot Nothing AndAlso g_objWD.BtnInstncId = InstncID Then AddProperty("WD")
                     End Select
                     ' Unlike the appointment path, placeholders here are filled even when
@@ -556,13 +550,13 @@ Partial Module modOutlook
                     strAltBdy = RplcVrbls(strAltBdy, "Text")
                     strDsplyTxt = RplcVrbls(strDsplyTxt, "Text")
                     strDefaultLoc = RplcVrbls(strDefaultLoc, "Text")
-                    If g_LineChanges <> 0 Then
+                    If g_LineChanges <> g_NONE Then
                         If UseWord Then
                             objMyWord = MyEmail_f.GetInspector
                             MyWordDoc = objMyWord.WordEditor
                             If MyWordDoc Is Nothing Then
                                 'no word doc and body format is text, process text
-                                If strBdyFrmt = g_olFormatPlain Or strBdyFrmt = g_olFormatRichText Then
+                                If BdyFrmt = g_olFormatPlain Or BdyFrmt = g_olFormatRichText Then
                                     strBdy = MyEmail_f.Body
                                     EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(13, BtnIndx), BtnIndx)
                                     MyEmail_f.Body = strBdy
@@ -572,10 +566,10 @@ Partial Module modOutlook
                                     MyEmail_f.HTMLBody = strBdy
                                 End If
                             Else
-                                EditWordBody(MyWordDoc, strBdyFrmt, BtnIndx, strSprtr, strAltBdy, strDsplyTxt, strLogoImg, strLogoLink, strLogoTxt, strDsplyImg, strAltMsgLng, strDsplyLnk, ParametersINI.CBButtonArray(13, BtnIndx), 0)
+                                EditWordBody(MyWordDoc, BdyFrmt, BtnIndx, strSprtr, strAltBdy, strDsplyTxt, strLogoImg, strLogoLink, strLogoTxt, strDsplyImg, strAltMsgLng, strDsplyLnk, ParametersINI.CBButtonArray(13, BtnIndx), 0)
                             End If
                         Else
-                            If strBdyFrmt = g_olFormatPlain Or strBdyFrmt = g_olFormatRichText Then
+                            If BdyFrmt = g_olFormatPlain Or BdyFrmt = g_olFormatRichText Then
                                 strBdy = MyEmail_f.Body
                                 EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(13, BtnIndx), BtnIndx)
                                 MyEmail_f.Body = strBdy
@@ -587,19 +581,19 @@ Partial Module modOutlook
 
                         End If
                         ' For mail, the location text is kept in g_LctnStrng rather than on the
-                        ' item, in the slot whose row 5 handle equals Action.
-                        MLIndx = GetMlIndxByHndl(Action)
+                        ' item, in the slot whose row 5 handle equals ThsHndl.
+                        MLIndx = GetMlIndxByHndl(ThsHndl)
                         ' Each add appends " | " and the location, so an empty slot becomes " |
                         ' Bridge 42". Schedule additions are remembered in strChngsSubj and
                         ' WebDial additions in strChngsLoc.
-                        If g_LineChanges = 1 Then
+                        If g_LineChanges = g_ADD Then
                             'put changes into location box
                             If InStr(g_LctnStrng(MLIndx), strDefaultLoc, CompareMethod.Text) = 0 Then
                                 g_LctnStrng(MLIndx) = g_LctnStrng(MLIndx) + " | " + strDefaultLoc
                                 If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then strChngsLoc = strDefaultLoc
                                 If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 1 Then strChngsSubj = strDefaultLoc
                             End If
-                        ElseIf g_LineChanges = 2 Then
+                        ElseIf g_LineChanges = g_CHANGE Then
                             ' Changes and deletes act only on the memory that matches the button
                             ' type, so a schedule click never touches the remembered WebDial text.
                             If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then
@@ -609,7 +603,7 @@ Partial Module modOutlook
                                 g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsSubj, strDefaultLoc)
                                 strChngsSubj = strDefaultLoc
                             End If
-                        ElseIf g_LineChanges = 3 Then
+                        ElseIf g_LineChanges = g_DELETE Then
                             If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then
                                 g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsLoc, "")
                                 strChngsLoc = ""
@@ -637,7 +631,7 @@ Partial Module modOutlook
         Dim olInspector As Inspector
         ' For Word-mail inspectors, the add-in's Word command bars are removed through m_OutAddin
         ' before the item is sent.
-        If CType(ThisMailItem.GetInspector, Inspector).IsWordMail Then
+        If ThisMailItem.GetInspector.IsWordMail Then
             olInspector = ThisMailItem.GetInspector
             ThisDoc = TryCast(olInspector.WordEditor, Document)
             If ThisDoc IsNot Nothing Then
@@ -843,10 +837,10 @@ L0:     ReleaseComObject(ThisDoc)
     ''' </summary>
     Private Sub AddLineTxt(ByVal BtnIndx As Integer, ByVal LineNumber As String, ByVal MyBodyFormat As Integer, ByVal MyWordDoc As Document)
         'adds the text for a single button line to the email.
-        Dim bkMrkNm As String, sDispImgFlag As Integer, strIndx As String
+        Dim bkMrkNm As String, PstnFlg As Integer, strIndx As String
         strIndx = BtnIndx.ToString
-        sDispImgFlag = ParametersINI.CBButtonArray(If(LineNumber = "L1", 14, 16), BtnIndx)
-        If sDispImgFlag = 0 Then
+        PstnFlg = ParametersINI.CBButtonArray(If(LineNumber = "L1", 14, 16), BtnIndx)
+        If PstnFlg = 0 Then
             bkMrkNm = "Btn" + strIndx + LineNumber + "H"
         Else
             bkMrkNm = "Btn" + strIndx + LineNumber + "L"
@@ -878,9 +872,9 @@ L0:     ReleaseComObject(ThisDoc)
     ''' "L".
     ''' </summary>
     Private Sub AddBkMrkLine(ByVal sBtnIndx As String, ByVal LineNumber As String, ByVal MyWordDoc As Document)
-        Dim IhMx As Integer
-        If LineNumber = "L1" Then IhMx = 14 Else IhMx = 16
-        If CInt(ParametersINI.CBButtonArray(IhMx, CInt(sBtnIndx))) = 0 Then
+        Dim PstnRow As Integer
+        If LineNumber = "L1" Then PstnRow = 14 Else PstnRow = 16
+        If CInt(ParametersINI.CBButtonArray(PstnRow, CInt(sBtnIndx))) = 0 Then
             AddBkMrkLnLocation(sBtnIndx, LineNumber, "H", MyWordDoc)
         Else
             AddBkMrkLnLocation(sBtnIndx, LineNumber, "L", MyWordDoc)
@@ -1046,16 +1040,16 @@ L0:     ReleaseComObject(ThisDoc)
     Public Function getCstmRbn(ByVal RibbonFile As String, ByRef ThsRbn As String) As Boolean
         ThsRbn = ""
         getCstmRbn = False
-        Dim itmFlNm As String, strTabNm As Integer, strEndTb As Integer
+        Dim itmFlNm As String, TbStrt As Integer, TbEnd As Integer
 
         itmFlNm = g_DataFolder
         itmFlNm = itmFlNm + "\" + RibbonFile + ".xml"
         If My.Computer.FileSystem.FileExists(itmFlNm) Then
             ThsRbn = My.Computer.FileSystem.ReadAllText(itmFlNm)
-            strTabNm = InStr(ThsRbn, "<tabs>", CompareMethod.Text) + 5
-            ThsRbn = ThsRbn.Substring(strTabNm)
-            strEndTb = InStr(ThsRbn, "</tabs>", CompareMethod.Text) - 1
-            ThsRbn = ThsRbn.Substring(0, strEndTb)
+            TbStrt = InStr(ThsRbn, "<tabs>", CompareMethod.Text) + 5
+            ThsRbn = ThsRbn.Substring(TbStrt)
+            TbEnd = InStr(ThsRbn, "</tabs>", CompareMethod.Text) - 1
+            ThsRbn = ThsRbn.Substring(0, TbEnd)
             getCstmRbn = True
         End If
     End Function
@@ -1102,9 +1096,7 @@ L0:     ReleaseComObject(ThisDoc)
     ''' standard button, so both refer to the same column.
     ''' </summary>
     Friend Function CrtAdminBtn(ByVal i As Integer, ByVal BtnId As String) As String
-        Dim strAdmBtn As String
-        strAdmBtn = "<dropDown " + "id = " + ControlChars.Quote + BtnId + "Btn" + CStr(i) + "Adm" + ControlChars.Quote + " label=" & ControlChars.Quote & ParametersINI.CBButtonArray(0, i) & " " & ControlChars.Quote & " getItemCount=" & ControlChars.Quote & "GetItemCount" & ControlChars.Quote & " getSelectedItemIndex =" & ControlChars.Quote & "GetSelectedItem" & ControlChars.Quote & " " + " getItemID=" + ControlChars.Quote & "GetItemID" & ControlChars.Quote & " getItemLabel=" + ControlChars.Quote & "GetItemLabel" & ControlChars.Quote + "  " & " tag=" & ControlChars.Quote & CStr(i) & ControlChars.Quote & " screentip=" + ControlChars.Quote & ParametersINI.CBButtonArray(1, i) & " " + ControlChars.Quote & " onAction=" + ControlChars.Quote & "RbnBtnAdmClck" + ControlChars.Quote + " getVisible=" + ControlChars.Quote + "ShowButtonAdm" + ControlChars.Quote + " image=" + ControlChars.Quote + "btn" + CStr(i) + ControlChars.Quote + " />"
-        Return strAdmBtn
+        Return "<dropDown " + "id = " + ControlChars.Quote + BtnId + "Btn" + CStr(i) + "Adm" + ControlChars.Quote + " label=" & ControlChars.Quote & ParametersINI.CBButtonArray(0, i) & " " & ControlChars.Quote & " getItemCount=" & ControlChars.Quote & "GetItemCount" & ControlChars.Quote & " getSelectedItemIndex =" & ControlChars.Quote & "GetSelectedItem" & ControlChars.Quote & " " + " getItemID=" + ControlChars.Quote & "GetItemID" & ControlChars.Quote & " getItemLabel=" + ControlChars.Quote & "GetItemLabel" & ControlChars.Quote + "  " & " tag=" & ControlChars.Quote & CStr(i) & ControlChars.Quote & " screentip=" + ControlChars.Quote & ParametersINI.CBButtonArray(1, i) & " " + ControlChars.Quote & " onAction=" + ControlChars.Quote & "RbnBtnAdmClck" + ControlChars.Quote + " getVisible=" + ControlChars.Quote + "ShowButtonAdm" + ControlChars.Quote + " image=" + ControlChars.Quote + "btn" + CStr(i) + ControlChars.Quote + " />"
     End Function
     ''' <summary>
     ''' Collects the current CSPPrmtr0 to 9 and CSPLst0 to 1 parameter values into a new dictionary

@@ -96,7 +96,7 @@ Friend Module modSchdl
             ' Removes seconds from the culture's short time pattern, so "HH:mm:ss" becomes "HH:mm"
             ' while "h:mm tt" stays as it is; the result is stored so that both time pickers use
             ' the same format.
-            g_objSchdl.TmFrmt = Replace(DateTimeFormatInfo.CurrentInfo.ShortTimePattern.ToString, ":ss", "", _
+            g_objSchdl.TmFrmt = Replace(DateTimeFormatInfo.CurrentInfo.ShortTimePattern, ":ss", "", _
                                         1, -1, CompareMethod.Text)
             .dtpStrtTm.Value = .dtpStrtDt.Value
             .dtpStrtTm.CustomFormat = g_objSchdl.TmFrmt
@@ -462,7 +462,7 @@ Friend Module modSchdl
                           "Schedule Button and select Remove, or Send the " & _
                           "E-Mail, or Close the E-Mail.", vbInformation)
                 ' g_LineChanges is reset on both refusal paths.
-                g_LineChanges = 0
+                g_LineChanges = g_NONE
             End If
 
         Else
@@ -470,7 +470,7 @@ Friend Module modSchdl
                       "Schedule Function." & Environment.NewLine & _
                       "Send or Close the other E-Mail and try again.", _
                       vbInformation)
-            g_LineChanges = 0
+            g_LineChanges = g_NONE
         End If
 
     End Sub

@@ -162,7 +162,7 @@ Module modStUp
                 .TabIndex = PrmtrCntr + 1
                 ' display only. CSP read only properties should not be changed in cstm dlogs.
                 .Text = g_objCurrentProfile.ProfilePrmtrName
-                Ctls.Add(CType(txbPrmtr, System.Windows.Forms.Control))
+                Ctls.Add(txbPrmtr)
                 TpLn = TpLn + 22
             End With
 
@@ -344,7 +344,7 @@ Module modStUp
 
     End Sub
     Public Sub CstmImg(ThsFrm As frmStUp)
-        Dim Parent As String = ""
+        Dim FrmTtl As String = ""
         Dim Prpty As String = ""
 
         With ThsFrm
@@ -374,8 +374,8 @@ Module modStUp
 
             ' change the form title. In case a distributed outlook user does not
             ' have permission to modify outlook properties
-            Call getPrmtr("CSPStUpFrmTtl", Parent)
-            .Text = Parent
+            Call getPrmtr("CSPStUpFrmTtl", FrmTtl)
+            .Text = FrmTtl
 
         End With
 
@@ -383,14 +383,12 @@ Module modStUp
 
     Public Sub ON_frmStUp_btnOK_Click(ths_frmStUp As frmStUp)
         Dim OLUserName As String = ""
-        Dim rtnVal As Boolean = False
         Dim PrflCBCntrl As System.Windows.Forms.CheckBox = Nothing
         Dim OLUserNameTxbCntrl As System.Windows.Forms.TextBox = Nothing
         Dim ctrls() As System.Windows.Forms.Control
         Dim Ctls As System.Windows.Forms.Control.ControlCollection
         Dim OLUsrNmTxbPrflSts As String = String.Empty
         Dim ProfileName As String = ""
-        Dim NewProfileName As String
         Dim ProfileSaved As Boolean = True
 
         With ths_frmStUp

@@ -131,7 +131,7 @@ Module modWbDlgs
             Frm.Close()
             ' PC is deleted only when the form set unld and g_LineChanges is 3; onWDbtnOKClick
             ' itself sets only 1 or 2.
-            If (g_objWD.unld And (g_LineChanges = 3)) Then
+            If (g_objWD.unld And (g_LineChanges = g_DELETE)) Then
                 If IsApntmnt Then
                     ApntmntItm.UserProperties.Item("PC").Delete()
                 Else
@@ -168,7 +168,7 @@ Module modWbDlgs
                           "Send or Close the other Item and try again.", MsgBoxStyle.Information)
             End If
             ' Reset to 0 because nothing was changed on this item.
-            g_LineChanges = 0
+            g_LineChanges = g_NONE
         End If
         
     End Sub
@@ -194,9 +194,9 @@ Module modWbDlgs
         End With
 
         If m_frmWD.btnOK.Tag.ToString = "NEW" Then
-            g_LineChanges = 1
+            g_LineChanges = g_ADD
         Else
-            g_LineChanges = 2
+            g_LineChanges = g_CHANGE
         End If
 
         If g_objWD.PrtcpntCdIndx = 1 Then

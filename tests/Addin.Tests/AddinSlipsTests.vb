@@ -124,12 +124,12 @@ Public Class AddinSlipsTests
     Public Sub PlainTextBodyPlacesLine2ByItsRowAndClearsOnlyRememberedText()
         ParametersINI.CBButtonArray(16, 0) = "1"
         ParametersINI.CBButtonArray(17, 0) = "0"
-        g_LineChanges = 1
+        g_LineChanges = g_ADD
         Dim strBdy As String = "Hello"
         EditTextBody(strBdy, "", "", "Logo", "", "Second line", 0, 0)
         Assert.Contains("Logo" & vbCrLf & "Second line", strBdy)
 
-        g_LineChanges = 3
+        g_LineChanges = g_DELETE
         EditTextBody(strBdy, "", "", "", "Signature", "", 1, 1) ' forgets what an earlier click left
         strBdy = "Hello there world"
         EditTextBody(strBdy, "", "", "", "Signature", "", 1, 1)
