@@ -341,11 +341,11 @@ Public Class Connect : Implements IDTExtensibility2
         Try
             Dim val As Integer = CInt(control.Tag)
             'if button is visible...CBButtonsArray(12, x) <> 0 
-            If NumericOnly(CBButtonArray(12, val)) > 0 Then
+            If NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, val)) > 0 Then
                 If Not g_ShowProfileBtn Then Return True
 
                 'If ShowProfiles button is visible and assigned.main.vers>4 then make button invisible
-                If NumericOnly(CBButtonArray(13, val)) = 4 Then
+                If NumericOnly(CBButtonArray(CBB_INDX_TYP, val)) = BtnTyp.Setup Then
                     Return True
                 Else
                     Return False
@@ -373,7 +373,7 @@ Public Class Connect : Implements IDTExtensibility2
         Dim val As Integer = CInt(control.Tag)
 
         'if button is visible...CBButtonsArray(12, x) <> 0 
-        If NumericOnly(CBButtonArray(12, val)) > 0 Then
+        If NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, val)) > 0 Then
             If g_ShowProfileBtn Then
                 Return True
             Else
@@ -457,7 +457,7 @@ Public Class Connect : Implements IDTExtensibility2
     Public Sub RbnBtnClck(ByVal Btn As Office.IRibbonControl)
         Try
             Dim form As frmAdminSetup
-            If CInt(CBButtonArray(13, CInt(Btn.Tag))) = 4 AndAlso g_ShowProfileBtn Then
+            If CInt(CBButtonArray(CBB_INDX_TYP, CInt(Btn.Tag))) = BtnTyp.Setup AndAlso g_ShowProfileBtn Then
                 form = New frmAdminSetup : form.ShowDialog()
                 Exit Sub
             End If
@@ -661,9 +661,9 @@ Public Class Connect : Implements IDTExtensibility2
     ''' </summary>
     Private Sub m_colInspectors_NewInspector(ByVal Inspector As Outlook.Inspector) Handles m_colInspectors.NewInspector
         GlobalDeclarations.m_olInspector = Inspector
-        If g_OLVrsn < 12 AndAlso Inspector.IsWordMail Then
+        If g_OLVrsn < OlVrsn.OL2007 AndAlso Inspector.IsWordMail Then
             AddCmdBr(Inspector.WordEditor.CommandBars, g_WECmdBrNm, getReference(Inspector), 0, OlObjectClass.olMail)
-        ElseIf g_OLVrsn < 12 Then
+        ElseIf g_OLVrsn < OlVrsn.OL2007 Then
             AddCmdBr(Inspector.CommandBars, g_OECmdBrNm, getReference(Inspector), 0, If(TypeOf Inspector.CurrentItem Is MailItem, OlObjectClass.olMail, OlObjectClass.olAppointment))
         End If
     End Sub

@@ -141,7 +141,7 @@ Module ModOL2003
             ' so repeated clicks do not pile up lines.
             If Not (Trim(BodyTxt1(BtnIndx)) = "") And Not InStr(HoldBdy, BodyTxt1(BtnIndx)) = 0 Then
                 HoldBdy = Replace(HoldBdy, BodyTxt1(BtnIndx), ThisL1)
-            ElseIf NumericOnly(CBButtonArray(14, BtnIndx)) = 0 Then
+            ElseIf NumericOnly(CBButtonArray(CBB_INDX_L1_PSTN, BtnIndx)) = 0 Then
                 ' Worked example: body "AB" & vbCrLf & "LOGO" finds LOGO at 5, so InstrVar is 3
                 ' and RstVar is vbCrLf & "LOGO". The result is "AB" & ThisL1 & vbCrLf & vbCrLf &
                 ' "LOGO".
@@ -159,7 +159,7 @@ Module ModOL2003
         If Not (Trim(ThisL2) = "") And g_LineChanges = g_ADD Then
             If Not (Trim(BodyTxt2(BtnIndx)) = "") And Not InStr(HoldBdy, BodyTxt2(BtnIndx)) = 0 Then
                 HoldBdy = Replace(HoldBdy, BodyTxt2(BtnIndx), ThisL2)
-            ElseIf NumericOnly(CBButtonArray(16, BtnIndx)) = 0 Then
+            ElseIf NumericOnly(CBButtonArray(CBB_INDX_L2_PSTN, BtnIndx)) = 0 Then
                 InstrVar = InStr(HoldBdy, LogoTxt) - 2
                 RstVar = Mid(HoldBdy, InstrVar)
                 HoldBdy = Left(HoldBdy, InstrVar - 1) & ThisL2 & vbCrLf & RstVar
@@ -285,15 +285,15 @@ Module ModOL2003
         Dim StrtHTML1 As String
         Dim StrtHTML2 As String
 
-        If CBButtonArray(3, BtnIndx) = "1" Then
-            StrtHTML1 = CBButtonArray(2, BtnIndx) & " <A href='" & CBButtonArray(4, BtnIndx) & "'>" & CBButtonArray(5, BtnIndx) & "</A> " & CBButtonArray(6, BtnIndx)
+        If CBButtonArray(CBB_INDX_L1_DO_URL, BtnIndx) = "1" Then
+            StrtHTML1 = CBButtonArray(CBB_INDX_L1_TXT_BFR, BtnIndx) & " <A href='" & CBButtonArray(CBB_INDX_L1_URL_ADRS, BtnIndx) & "'>" & CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, BtnIndx) & "</A> " & CBButtonArray(CBB_INDX_L1_TXT_AFTR, BtnIndx)
         Else
-            StrtHTML1 = CBButtonArray(2, BtnIndx)
+            StrtHTML1 = CBButtonArray(CBB_INDX_L1_TXT_BFR, BtnIndx)
         End If
-        If CBButtonArray(8, BtnIndx) = "1" Then
-            StrtHTML2 = CBButtonArray(7, BtnIndx) & " <A href='" & CBButtonArray(9, BtnIndx) & "'>" & CBButtonArray(10, BtnIndx) & "</A> " & CBButtonArray(11, BtnIndx)
+        If CBButtonArray(CBB_INDX_L2_DO_URL, BtnIndx) = "1" Then
+            StrtHTML2 = CBButtonArray(CBB_INDX_L2_TXT_BFR, BtnIndx) & " <A href='" & CBButtonArray(CBB_INDX_L2_URL_ADRS, BtnIndx) & "'>" & CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, BtnIndx) & "</A> " & CBButtonArray(CBB_INDX_L2_TXT_AFTR, BtnIndx)
         Else
-            StrtHTML2 = CBButtonArray(7, BtnIndx)
+            StrtHTML2 = CBButtonArray(CBB_INDX_L2_TXT_BFR, BtnIndx)
         End If
 
         'Variable Replacement
@@ -301,8 +301,8 @@ Module ModOL2003
         StrtHTML2 = RplcVrbls(StrtHTML2, "HTML")
 
         'Check Font Face Settings
-        If NumericOnly(CBButtonArray(15, BtnIndx)) = 1 Then StrtHTML1 = "<FONT SIZE=1 FACE='Times New Roman'>" & StrtHTML1 & "</FONT>"
-        If NumericOnly(CBButtonArray(17, BtnIndx)) = 1 Then StrtHTML2 = "<FONT SIZE=1 FACE='Times New Roman'>" & StrtHTML2 & "</FONT>"
+        If NumericOnly(CBButtonArray(CBB_INDX_L1_FNT_SZ, BtnIndx)) = 1 Then StrtHTML1 = "<FONT SIZE=1 FACE='Times New Roman'>" & StrtHTML1 & "</FONT>"
+        If NumericOnly(CBButtonArray(CBB_INDX_L2_FNT_SZ, BtnIndx)) = 1 Then StrtHTML2 = "<FONT SIZE=1 FACE='Times New Roman'>" & StrtHTML2 & "</FONT>"
 
 
         ' The comment markers act as fixed anchors in the HTML. HOLD=ABOVE is where button lines
@@ -330,7 +330,7 @@ Module ModOL2003
             ' When g_OLVrsn is 11, only empty logo markers are written. Otherwise an IMG tag
             ' refers to "cid:MyLogoImage", which matches the content ID set on the attachment
             ' further down.
-            If g_OLVrsn = 11 Then
+            If g_OLVrsn = OlVrsn.OL2003 Then
                 'For Outlook 2003 and 2007 we can not use an absolute URL. We must insert the image as an attachment and reference by content-id.
                 HoldBdy = Left(HoldBdy, MsgLoc - 1) & vbCrLf & "<BR><!--==START=LOGO==--><!--==END=LOGO==-->" & vbCrLf & MsgTxt
             Else
@@ -363,7 +363,7 @@ Module ModOL2003
         If InStr(HoldBdy, "<!--==BTN" & BtnIndx & "==-->") = 0 And g_LineChanges = g_ADD Then
             'If the button text to be inserted after is not empty then add it
             If Not StrtHTML1 = "" Then
-                If NumericOnly(CBButtonArray(14, BtnIndx)) = 0 Then
+                If NumericOnly(CBButtonArray(CBB_INDX_L1_PSTN, BtnIndx)) = 0 Then
                     AttchLoc = "<!--==HOLD=ABOVE==-->"
                 Else
                     AttchLoc = "<!--==HOLD=BELOW==-->"
@@ -375,7 +375,7 @@ Module ModOL2003
             End If
             'If the button text to be inserted before is not empty then add it
             If Not StrtHTML2 = "" Then
-                If NumericOnly(CBButtonArray(16, BtnIndx)) = 0 Then
+                If NumericOnly(CBButtonArray(CBB_INDX_L2_PSTN, BtnIndx)) = 0 Then
                     AttchLoc = "<!--==HOLD=ABOVE==-->"
                 Else
                     AttchLoc = "<!--==HOLD=BELOW==-->"

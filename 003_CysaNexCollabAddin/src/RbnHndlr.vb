@@ -76,7 +76,7 @@ Friend Module RbnHndlr
 
         Dim rid As Integer
 
-        If g_OLVrsn > 11 Then
+        If g_OLVrsn > OlVrsn.OL2003 Then
             Dim rb As CommandBar = MlItm.GetInspector.CommandBars("Ribbon")
             rid = rb.InstanceId
         Else
@@ -94,7 +94,7 @@ Friend Module RbnHndlr
 
         Dim rid As Integer
 
-        If g_OLVrsn > 11 Then
+        If g_OLVrsn > OlVrsn.OL2003 Then
             Dim rb As CommandBar = ApntmntItm.GetInspector.CommandBars("Ribbon")
             rid = rb.InstanceId
         Else

@@ -32,7 +32,7 @@ Friend Class frmMsg
         pctrInfrmtn.Visible = False
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Copy_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Copy_Button.Click
         ' The True argument keeps the text on the clipboard after the application exits.
         Clipboard.SetDataObject(lblMsg.Text, True)
     End Sub

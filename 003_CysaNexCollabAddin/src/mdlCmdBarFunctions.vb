@@ -94,7 +94,7 @@ Module mdlCmdBarFunctions
         Dim CtrlBtn As office.CommandBarControl
 
         GetPrmtr("CBExplr", ShwExplrBtn)
-        If g_OLVrsn <= 12 And ShwExplrBtn = "1" Then
+        If g_OLVrsn <= OlVrsn.OL2007 And ShwExplrBtn = "1" Then
             'Add Initial Command Bar
             'Wrap this statement in an On Error Resume Next.
             'This causes problems when trying to create a new command bar!!!!!
@@ -210,7 +210,7 @@ CleanUp:
         Dim iBtn As Integer
         Dim MyCBB As office.CommandBarButton
         For iBtn = 0 To UBound(CBButtonArray, 2)
-            If CInt(CBButtonArray(12, iBtn)) > 0 Then
+            If CInt(CBButtonArray(CBB_INDX_SHW_BTN, iBtn)) > 0 Then
                 Select Case iBtn
                     Case 0
                         ' The optional caption, tooltip and type arguments are overwritten from
@@ -244,7 +244,7 @@ CleanUp:
     ''' </summary>
     Friend Sub SetBtn(ByVal BtnIndx As Integer, ByVal ThsBtn As office.CommandBarButton, _
             ByVal ItmCls As Outlook.OlObjectClass)
-        Dim BtnAst As Integer = NumericOnly(CBButtonArray(12, BtnIndx))
+        Dim BtnAst As Integer = NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, BtnIndx))
 
         If Not ThsBtn Is Nothing Then
             If ItmCls = Outlook.OlObjectClass.olMail Then
@@ -301,23 +301,23 @@ CleanUp:
 
         Dim iBtn As Integer
         For iBtn = 0 To UBound(CBButtonArray, 2)
-            If CInt(CBButtonArray(12, iBtn)) > 0 Then
+            If CInt(CBButtonArray(CBB_INDX_SHW_BTN, iBtn)) > 0 Then
                 Select Case iBtn
                     Case 0
-                        oBtn0 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(0, iBtn), iBtn, CBButtonArray(1, iBtn), _
-                           NumericOnly(CBButtonArray(13, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(12, iBtn)), ItmCls)
+                        oBtn0 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(CBB_INDX_CPTN, iBtn), iBtn, CBButtonArray(CBB_INDX_TLTP, iBtn), _
+                           NumericOnly(CBButtonArray(CBB_INDX_TYP, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, iBtn)), ItmCls)
                     Case 1
-                        oBtn1 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(0, iBtn), iBtn, CBButtonArray(1, iBtn), _
-                           NumericOnly(CBButtonArray(13, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(12, iBtn)), ItmCls)
+                        oBtn1 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(CBB_INDX_CPTN, iBtn), iBtn, CBButtonArray(CBB_INDX_TLTP, iBtn), _
+                           NumericOnly(CBButtonArray(CBB_INDX_TYP, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, iBtn)), ItmCls)
                     Case 2
-                        oBtn2 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(0, iBtn), iBtn, CBButtonArray(1, iBtn), _
-                           NumericOnly(CBButtonArray(13, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(12, iBtn)), ItmCls)
+                        oBtn2 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(CBB_INDX_CPTN, iBtn), iBtn, CBButtonArray(CBB_INDX_TLTP, iBtn), _
+                           NumericOnly(CBButtonArray(CBB_INDX_TYP, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, iBtn)), ItmCls)
                     Case 3
-                        oBtn3 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(0, iBtn), iBtn, CBButtonArray(1, iBtn), _
-                           NumericOnly(CBButtonArray(13, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(12, iBtn)), ItmCls)
+                        oBtn3 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(CBB_INDX_CPTN, iBtn), iBtn, CBButtonArray(CBB_INDX_TLTP, iBtn), _
+                           NumericOnly(CBButtonArray(CBB_INDX_TYP, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, iBtn)), ItmCls)
                     Case 4
-                        oBtn4 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(0, iBtn), iBtn, CBButtonArray(1, iBtn), _
-                           NumericOnly(CBButtonArray(13, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(12, iBtn)), ItmCls)
+                        oBtn4 = AddBtn(CmdBrs, ThisCmdBrNm, CBButtonArray(CBB_INDX_CPTN, iBtn), iBtn, CBButtonArray(CBB_INDX_TLTP, iBtn), _
+                           NumericOnly(CBButtonArray(CBB_INDX_TYP, iBtn)), MlItmIndx, WrdHndl, NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, iBtn)), ItmCls)
                 End Select
             End If
         Next
@@ -384,10 +384,10 @@ CleanUp:
         Dim MyCBc As office.CommandBarPopup
         Dim MyCBBc As office.CommandBarButton = Nothing
         If BtnIndx < 5 Then
-            Cptn = CBButtonArray(0, BtnIndx)
-            TlTp = CBButtonArray(1, BtnIndx)
-            MyBtnTyp = NumericOnly(CBButtonArray(13, BtnIndx))
-            ShwBtnCls = NumericOnly(CBButtonArray(12, BtnIndx))
+            Cptn = CBButtonArray(CBB_INDX_CPTN, BtnIndx)
+            TlTp = CBButtonArray(CBB_INDX_TLTP, BtnIndx)
+            MyBtnTyp = NumericOnly(CBButtonArray(CBB_INDX_TYP, BtnIndx))
+            ShwBtnCls = NumericOnly(CBButtonArray(CBB_INDX_SHW_BTN, BtnIndx))
         End If
         Dim BtnSffx As String = ""
 
@@ -566,7 +566,7 @@ CleanUp:
         Dim CntrlBtn As office.CommandBarControl
 
         GetPrmtr("CBExplr", ShwExplrBtn)
-        If g_OLVrsn <= 12 And ShwExplrBtn = "1" Then
+        If g_OLVrsn <= OlVrsn.OL2007 And ShwExplrBtn = "1" Then
             Dim COECmbrs As office.CommandBars = m_olExplorer.CommandBars
             Dim COECmbr As office.CommandBar
             On Error Resume Next

@@ -770,49 +770,49 @@ ExitRoutine:
 
         Select Case BtnNm
             Case "Button Type"
-                BtnIndx = 13
+                BtnIndx = CBB_INDX_TYP
             Case "Caption"
-                BtnIndx = 0
+                BtnIndx = CBB_INDX_CPTN
             Case "Edit Caption Tooltip"
-                BtnIndx = 21
+                BtnIndx = CBBIndxEdtCptnTltp
             Case "Line1 Do Hyperlink"
-                BtnIndx = 3
+                BtnIndx = CBB_INDX_L1_DO_URL
             Case "Line1 Font Size"
-                BtnIndx = 15
+                BtnIndx = CBB_INDX_L1_FNT_SZ
             Case "Line1 Position"
-                BtnIndx = 14
+                BtnIndx = CBB_INDX_L1_PSTN
             Case "Line1 Text After"
-                BtnIndx = 6
+                BtnIndx = CBB_INDX_L1_TXT_AFTR
             Case "Line1 Text Before"
-                BtnIndx = 2
+                BtnIndx = CBB_INDX_L1_TXT_BFR
             Case "Line1 Text To Display"
-                BtnIndx = 5
+                BtnIndx = CBB_INDX_L1_TXT_TO_DSPLY
             Case "Line1 URL"
-                BtnIndx = 4
+                BtnIndx = CBB_INDX_L1_URL_ADRS
             Case "Line2 Do Hyperlink"
-                BtnIndx = 8
+                BtnIndx = CBB_INDX_L2_DO_URL
             Case "Line2 Font Size"
-                BtnIndx = 17
+                BtnIndx = CBB_INDX_L2_FNT_SZ
             Case "Line2 Position"
-                BtnIndx = 16
+                BtnIndx = CBB_INDX_L2_PSTN
             Case "Line2 Text After"
-                BtnIndx = 11
+                BtnIndx = CBB_INDX_L2_TXT_AFTR
             Case "Line2 Text Before"
-                BtnIndx = 7
+                BtnIndx = CBB_INDX_L2_TXT_BFR
             Case "Line2 Text To Display"
-                BtnIndx = 10
+                BtnIndx = CBB_INDX_L2_TXT_TO_DSPLY
             Case "Line2 URL"
-                BtnIndx = 9
+                BtnIndx = CBB_INDX_L2_URL_ADRS
             Case "Location"
-                BtnIndx = 19
+                BtnIndx = CBBIndxApntmntLctn
             Case "Participant Code"
-                BtnIndx = 18
+                BtnIndx = CBBIndxPrtcpntCd
             Case "Select Button Type"
-                BtnIndx = 20
+                BtnIndx = CBBIndxSlctTyp
             Case "Show Button"
-                BtnIndx = 12
+                BtnIndx = CBB_INDX_SHW_BTN
             Case "Tooltip"
-                BtnIndx = 1
+                BtnIndx = CBB_INDX_TLTP
             Case Else
                 GetBtnIndx = False
         End Select
@@ -841,31 +841,31 @@ ExitRoutine:
         'Loop through the existing ButtonPrmtrs
         For InndxA = 0 To UBound(ParametersINI.CBButtonArray, 2)
             'Does the position match a default button type?
-            If CInt(ParametersINI.CBButtonArray(13, InndxA)) = 2 Then
+            If CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, InndxA)) = BtnTyp.WebDialogs Then
                 'No fonts on controls
-                ParametersINI.CBButtonArray(14, InndxA) = "0"
-                ParametersINI.CBButtonArray(15, InndxA) = "0"
-                ParametersINI.CBButtonArray(16, InndxA) = "0"
-                ParametersINI.CBButtonArray(17, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L1_PSTN, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L1_FNT_SZ, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L2_PSTN, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L2_FNT_SZ, InndxA) = "0"
             End If
             'Does the position match a default button type?
-            If CInt(ParametersINI.CBButtonArray(13, InndxA)) = 1 Then
+            If CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, InndxA)) = BtnTyp.Schedule Then
                 'No hyperlink on line 1
-                ParametersINI.CBButtonArray(3, InndxA) = "0"
-                ParametersINI.CBButtonArray(4, InndxA) = ""
-                ParametersINI.CBButtonArray(5, InndxA) = ""
-                ParametersINI.CBButtonArray(6, InndxA) = ""
+                ParametersINI.CBButtonArray(CBB_INDX_L1_DO_URL, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L1_URL_ADRS, InndxA) = ""
+                ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, InndxA) = ""
+                ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_AFTR, InndxA) = ""
                 'No fonts
-                ParametersINI.CBButtonArray(14, InndxA) = "0"
-                ParametersINI.CBButtonArray(15, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L1_PSTN, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L1_FNT_SZ, InndxA) = "0"
                 'No prefix on line 2
-                ParametersINI.CBButtonArray(7, InndxA) = ""
-                ParametersINI.CBButtonArray(8, InndxA) = "0"
-                ParametersINI.CBButtonArray(9, InndxA) = ""
-                ParametersINI.CBButtonArray(10, InndxA) = ""
-                ParametersINI.CBButtonArray(11, InndxA) = ""
-                ParametersINI.CBButtonArray(16, InndxA) = "0"
-                ParametersINI.CBButtonArray(17, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_BFR, InndxA) = ""
+                ParametersINI.CBButtonArray(CBB_INDX_L2_DO_URL, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L2_URL_ADRS, InndxA) = ""
+                ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, InndxA) = ""
+                ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_AFTR, InndxA) = ""
+                ParametersINI.CBButtonArray(CBB_INDX_L2_PSTN, InndxA) = "0"
+                ParametersINI.CBButtonArray(CBB_INDX_L2_FNT_SZ, InndxA) = "0"
             End If
         Next
 

@@ -72,8 +72,8 @@ Partial Module modOutlook
         Else
             'a line gets its bookmark once; later clicks write into the same bookmark
             CreateButtonBookMarks(sBtnIndx, MyWordDoc, _
-                Trim(ThisL1) <> "" AndAlso Not MyWordDoc.Bookmarks.Exists("Btn" & sBtnIndx & "L1" & LnPos(BtnIndx, 14)), _
-                Trim(ThisL2) <> "" AndAlso Not MyWordDoc.Bookmarks.Exists("Btn" & sBtnIndx & "L2" & LnPos(BtnIndx, 16)))
+                Trim(ThisL1) <> "" AndAlso Not MyWordDoc.Bookmarks.Exists("Btn" & sBtnIndx & "L1" & LnPos(BtnIndx, CBB_INDX_L1_PSTN)), _
+                Trim(ThisL2) <> "" AndAlso Not MyWordDoc.Bookmarks.Exists("Btn" & sBtnIndx & "L2" & LnPos(BtnIndx, CBB_INDX_L2_PSTN)))
             If Trim(ThisL1) <> "" Then AddLineTxt(BtnIndx, "L1", MyBodyFormat, MyWordDoc)
             If Trim(ThisL2) <> "" Then AddLineTxt(BtnIndx, "L2", MyBodyFormat, MyWordDoc)
         End If

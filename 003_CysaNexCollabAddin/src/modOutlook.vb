@@ -140,7 +140,7 @@ Partial Module modOutlook
         ' Version 14 and above passes autoScale through the group labels. strAutoScale begins with
         ' a space and a quote, so when it is appended inside a label it closes the label value and
         ' adds autoScale as its own attribute, giving label="Tools " autoScale="true".
-        If g_OLVrsn >= 14 Then
+        If g_OLVrsn >= OlVrsn.OL2010 Then
             strOLNM = "http://schemas.microsoft.com/office/2009/07/customui"
             strAutoScale = " """ + " autoScale=" + """true"
         Else
@@ -230,7 +230,7 @@ Partial Module modOutlook
                 End If
                 ' On version 14 and above, the backstage Preferences tab is added for the explorer
                 ' even when a custom explorer file supplied the tabs.
-                If g_OLVrsn >= 14 Then
+                If g_OLVrsn >= OlVrsn.OL2010 Then
                     Parameters.GetPrmtr("OptnCptn", strOptnCptn)
                     strBckStgOtlk = "<backstage>"
                     strBckStgOtlk += "<tab id=" + ControlChars.Quote + "RenravelTab" + ControlChars.Quote + " label=" + ControlChars.Quote + strOptnCptn + ControlChars.Quote + ">"
@@ -273,7 +273,7 @@ Partial Module modOutlook
         End If
         ' On version 12 and below strAutoScale is already empty, so this strip only affects
         ' autoScale attributes that came in from a custom ribbon file.
-        If g_OLVrsn <= 12 Then strTmpRbn = Replace(strTmpRbn, "autoScale=" + ControlChars.Quote + "true" + ControlChars.Quote, "")
+        If g_OLVrsn <= OlVrsn.OL2007 Then strTmpRbn = Replace(strTmpRbn, "autoScale=" + ControlChars.Quote + "true" + ControlChars.Quote, "")
         Return strTmpRbn
     End Function
     ''' <summary>
@@ -335,14 +335,14 @@ Partial Module modOutlook
         Dim strPdId As String = ""
         For jCount = 0 To UBound(ParametersINI.CBButtonArray, 2)
             ' Example: a row 12 value of 6 passes for Msk 2 and Msk 4, but not for Msk 1.
-            If (Msk And CInt(ParametersINI.CBButtonArray(12, jCount))) <> Msk Then Continue For
+            If (Msk And CInt(ParametersINI.CBButtonArray(CBB_INDX_SHW_BTN, jCount))) <> Msk Then Continue For
             ' Buttons whose type in row 13 is 1 are left out of group 2, and out of a mask of 32
             ' if one is ever passed.
-            If (Msk = 2 Or Msk = 32) AndAlso CInt(ParametersINI.CBButtonArray(13, jCount)) = 1 Then Continue For
+            If (Msk = 2 Or Msk = 32) AndAlso CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, jCount)) = BtnTyp.Schedule Then Continue For
             strBtns += CrtStndrdBtn(jCount, BtnId)
             ' An admin dropdown follows the standard button on version 12 and above when row 23 is
             ' 1.
-            If g_OLVrsn >= 12 AndAlso CInt(ParametersINI.CBButtonArray(23, jCount)) = 1 Then strBtns += CrtAdminBtn(jCount, BtnId)
+            If g_OLVrsn >= OlVrsn.OL2007 AndAlso CInt(ParametersINI.CBButtonArray(CBB_INDX_STYLE, jCount)) = BtnStyle.Profile Then strBtns += CrtAdminBtn(jCount, BtnId)
         Next jCount
 
         ' The Activate button is added once per group, and only to groups that already have
@@ -366,8 +366,8 @@ Partial Module modOutlook
         Dim tmpBtnXML As String
         'standard buttons
         tmpBtnXML = "<button " + "id=" + ControlChars.Quote + BtnId + "Btn" + CStr(i) + "Std" + ControlChars.Quote + " label="
-        tmpBtnXML += ControlChars.Quote + ParametersINI.CBButtonArray(0, i) + " " + ControlChars.Quote + " tag=" + ControlChars.Quote + CStr(i) + ControlChars.Quote
-        tmpBtnXML += " screentip=" + ControlChars.Quote + ParametersINI.CBButtonArray(1, i) + " " + ControlChars.Quote + " size=" + ControlChars.Quote
+        tmpBtnXML += ControlChars.Quote + ParametersINI.CBButtonArray(CBB_INDX_CPTN, i) + " " + ControlChars.Quote + " tag=" + ControlChars.Quote + CStr(i) + ControlChars.Quote
+        tmpBtnXML += " screentip=" + ControlChars.Quote + ParametersINI.CBButtonArray(CBB_INDX_TLTP, i) + " " + ControlChars.Quote + " size=" + ControlChars.Quote
         tmpBtnXML += "normal" + ControlChars.Quote + " onAction=" + ControlChars.Quote + "RbnBtnClck" + ControlChars.Quote
         tmpBtnXML += " getVisible=" + ControlChars.Quote + "ShowButton" + ControlChars.Quote
         tmpBtnXML += " image=" + ControlChars.Quote + "btn" + CStr(i) + ControlChars.Quote + " />"
@@ -411,10 +411,10 @@ Partial Module modOutlook
         Static strChngsSubj As String = ""
         Static strChngsLoc As String = ""
         '==============================================================================
-        Select Case CInt(ParametersINI.CBButtonArray(13, BtnIndx))
-            Case 3  'custom file
+        Select Case CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx))
+            Case BtnTyp.CSP  'custom file
                 HndlCstmBtnClick(BtnIndx, InstncID)
-            Case 4  'start up
+            Case BtnTyp.Setup  'start up
                 ' With g_ShowProfileBtn set, the startup button opens the admin setup dialog
                 ' modally instead of running the startup handlers.
                 If g_ShowProfileBtn Then
@@ -430,7 +430,7 @@ Partial Module modOutlook
                 ' Version 12 and above always edits through the Word editor. Older versions use it
                 ' only for a Word-mail inspector holding a MailItem, and any failure while reading
                 ' the item falls back to non-Word editing.
-                If g_OLVrsn >= 12 Then
+                If g_OLVrsn >= OlVrsn.OL2007 Then
                     UseWord = True
                     ThsHndl = 0
                 ElseIf m_olInspector.IsWordMail Then
@@ -449,18 +449,18 @@ Partial Module modOutlook
                 ' The logo path is made absolute under g_DataFolder, using the file name that
                 ' AreLogosValid left in g_LogoImg.
                 strLogoImg = g_DataFolder + "\" + strLogoImg
-                strAltBdy = ParametersINI.CBButtonArray(2, BtnIndx)
-                If ParametersINI.CBButtonArray(3, BtnIndx) = "1" Then
-                    strAltBdy = strAltBdy + " " + ParametersINI.CBButtonArray(4, BtnIndx) + " " + ParametersINI.CBButtonArray(6, BtnIndx)
+                strAltBdy = ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_BFR, BtnIndx)
+                If ParametersINI.CBButtonArray(CBB_INDX_L1_DO_URL, BtnIndx) = "1" Then
+                    strAltBdy = strAltBdy + " " + ParametersINI.CBButtonArray(CBB_INDX_L1_URL_ADRS, BtnIndx) + " " + ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_AFTR, BtnIndx)
                 End If
-                strDsplyTxt = ParametersINI.CBButtonArray(7, BtnIndx)
+                strDsplyTxt = ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_BFR, BtnIndx)
 
-                If ParametersINI.CBButtonArray(8, BtnIndx) = "1" Then
-                    strDsplyTxt = strDsplyTxt + " " + ParametersINI.CBButtonArray(9, BtnIndx) + " " + ParametersINI.CBButtonArray(11, BtnIndx)
+                If ParametersINI.CBButtonArray(CBB_INDX_L2_DO_URL, BtnIndx) = "1" Then
+                    strDsplyTxt = strDsplyTxt + " " + ParametersINI.CBButtonArray(CBB_INDX_L2_URL_ADRS, BtnIndx) + " " + ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_AFTR, BtnIndx)
                 End If
                 ' Row 19 is the default location. For mail schedule buttons it is replaced below
                 ' by g_objSchdl.Lctn.
-                strDefaultLoc = ParametersINI.CBButtonArray(19, BtnIndx)
+                strDefaultLoc = ParametersINI.CBButtonArray(CBBIndxApntmntLctn, BtnIndx)
                 ' Only the active inspector's item is edited. Any item other than an appointment
                 ' or a mail does nothing after BtnStrt.
                 If TypeOf m_oApp.ActiveInspector.CurrentItem Is AppointmentItem Then
@@ -474,8 +474,8 @@ Partial Module modOutlook
                     End If
                     ' Appointments only run the WebDial step; schedule buttons just insert their
                     ' text.
-                    Select Case CInt(ParametersINI.CBButtonArray(13, BtnIndx))
-                        Case 2  'WebDial
+                    Select Case CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx))
+                        Case BtnTyp.WebDialogs  'WebDial
                             DoWD(InstncID, 0, UseWord, BtnIndx)
                     End Select
                     ' Placeholders are filled using Environment.NewLine breaks on both the Word
@@ -492,16 +492,16 @@ Partial Module modOutlook
                             If MyWordDoc Is Nothing Then
                                 'no Word, process body text
                                 strBdy = MyOL_f.Body
-                                EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(13, BtnIndx), BtnIndx)
+                                EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx), BtnIndx)
                                 MyOL_f.Body = strBdy
                             Else
                                 ' The final argument 1 marks the appointment case; the mail call
                                 ' below passes 0.
-                                EditWordBody(MyWordDoc, BdyFrmt, BtnIndx, strSprtr, strAltBdy, strDsplyTxt, strLogoImg, strLogoLink, strLogoTxt, strDsplyImg, strAltMsgLng, strDsplyLnk, ParametersINI.CBButtonArray(13, BtnIndx), 1)
+                                EditWordBody(MyWordDoc, BdyFrmt, BtnIndx, strSprtr, strAltBdy, strDsplyTxt, strLogoImg, strLogoLink, strLogoTxt, strDsplyImg, strAltMsgLng, strDsplyLnk, ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx), 1)
                             End If
                         Else
                             strBdy = MyOL_f.Body
-                            EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(13, BtnIndx), BtnIndx)
+                            EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx), BtnIndx)
                             MyOL_f.Body = strBdy
                         End If
                         ' Example of an add: Location "Room 5" with default "Bridge 42" gives
@@ -519,7 +519,7 @@ Partial Module modOutlook
                                 ' Only WebDial additions are remembered in strChngsLoc. A later
                                 ' change (2) replaces that text with the new default, and a delete
                                 ' (3) removes it.
-                                If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then strChngsLoc = strDefaultLoc
+                                If CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx)) = BtnTyp.WebDialogs Then strChngsLoc = strDefaultLoc
                             End If
                         ElseIf g_LineChanges = g_CHANGE Then
                             MyOL_f.Location = Replace(MyOL_f.Location, strChngsLoc, strDefaultLoc)
@@ -535,13 +535,13 @@ Partial Module modOutlook
                     ' BodyFormat decides between the Body and HTMLBody paths when no Word document
                     ' is available.
                     BdyFrmt = MyEmail_f.BodyFormat
-                    Select Case CInt(ParametersINI.CBButtonArray(13, BtnIndx))
-                        Case 1
+                    Select Case CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx))
+                        Case BtnTyp.Schedule
                             ' For schedule buttons, the location recorded becomes the schedule's
                             ' own location rather than row 19, when the schedule is this item's.
                             DoSchdl(MyEmail_f, InstncID, ThsHndl, True, BtnIndx)
                             If g_objSchdl IsNot Nothing AndAlso g_objSchdl.BtnInstncId = InstncID Then strDefaultLoc = g_objSchdl.Lctn : AddProperty("Sched")
-                        Case 2
+                        Case BtnTyp.WebDialogs
                             DoWD(InstncID, ThsHndl, True, BtnIndx)
                             If g_objWD IsNot Nothing AndAlso g_objWD.BtnInstncId = InstncID Then AddProperty("WD")
                     End Select
@@ -558,24 +558,24 @@ Partial Module modOutlook
                                 'no word doc and body format is text, process text
                                 If BdyFrmt = g_olFormatPlain Or BdyFrmt = g_olFormatRichText Then
                                     strBdy = MyEmail_f.Body
-                                    EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(13, BtnIndx), BtnIndx)
+                                    EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx), BtnIndx)
                                     MyEmail_f.Body = strBdy
                                 Else
                                     strBdy = MyEmail_f.HTMLBody
-                                    EditHTMLBody(strBdy, strSprtr, strDsplyImg, strDsplyLnk, strAltMsgLng, strLogoImg, strLogoTxt, strLogoLink, BtnIndx, ParametersINI.CBButtonArray(13, BtnIndx), MyEmail_f)
+                                    EditHTMLBody(strBdy, strSprtr, strDsplyImg, strDsplyLnk, strAltMsgLng, strLogoImg, strLogoTxt, strLogoLink, BtnIndx, ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx), MyEmail_f)
                                     MyEmail_f.HTMLBody = strBdy
                                 End If
                             Else
-                                EditWordBody(MyWordDoc, BdyFrmt, BtnIndx, strSprtr, strAltBdy, strDsplyTxt, strLogoImg, strLogoLink, strLogoTxt, strDsplyImg, strAltMsgLng, strDsplyLnk, ParametersINI.CBButtonArray(13, BtnIndx), 0)
+                                EditWordBody(MyWordDoc, BdyFrmt, BtnIndx, strSprtr, strAltBdy, strDsplyTxt, strLogoImg, strLogoLink, strLogoTxt, strDsplyImg, strAltMsgLng, strDsplyLnk, ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx), 0)
                             End If
                         Else
                             If BdyFrmt = g_olFormatPlain Or BdyFrmt = g_olFormatRichText Then
                                 strBdy = MyEmail_f.Body
-                                EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(13, BtnIndx), BtnIndx)
+                                EditTextBody(strBdy, strSprtr, strAltMsgLng, strLogoTxt, strAltBdy, strDsplyTxt, ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx), BtnIndx)
                                 MyEmail_f.Body = strBdy
                             Else
                                 strBdy = MyEmail_f.HTMLBody
-                                EditHTMLBody(strBdy, strSprtr, strDsplyImg, strDsplyLnk, strAltMsgLng, strLogoImg, strLogoTxt, strLogoLink, BtnIndx, ParametersINI.CBButtonArray(13, BtnIndx), MyEmail_f)
+                                EditHTMLBody(strBdy, strSprtr, strDsplyImg, strDsplyLnk, strAltMsgLng, strLogoImg, strLogoTxt, strLogoLink, BtnIndx, ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx), MyEmail_f)
                                 MyEmail_f.HTMLBody = strBdy
                             End If
 
@@ -590,24 +590,24 @@ Partial Module modOutlook
                             'put changes into location box
                             If InStr(g_LctnStrng(MLIndx), strDefaultLoc, CompareMethod.Text) = 0 Then
                                 g_LctnStrng(MLIndx) = g_LctnStrng(MLIndx) + " | " + strDefaultLoc
-                                If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then strChngsLoc = strDefaultLoc
-                                If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 1 Then strChngsSubj = strDefaultLoc
+                                If CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx)) = BtnTyp.WebDialogs Then strChngsLoc = strDefaultLoc
+                                If CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx)) = BtnTyp.Schedule Then strChngsSubj = strDefaultLoc
                             End If
                         ElseIf g_LineChanges = g_CHANGE Then
                             ' Changes and deletes act only on the memory that matches the button
                             ' type, so a schedule click never touches the remembered WebDial text.
-                            If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then
+                            If CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx)) = BtnTyp.WebDialogs Then
                                 g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsLoc, strDefaultLoc)
                                 strChngsLoc = strDefaultLoc
-                            ElseIf CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 1 Then
+                            ElseIf CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx)) = BtnTyp.Schedule Then
                                 g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsSubj, strDefaultLoc)
                                 strChngsSubj = strDefaultLoc
                             End If
                         ElseIf g_LineChanges = g_DELETE Then
-                            If CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 2 Then
+                            If CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx)) = BtnTyp.WebDialogs Then
                                 g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsLoc, "")
                                 strChngsLoc = ""
-                            ElseIf CInt(ParametersINI.CBButtonArray(13, BtnIndx)) = 1 Then
+                            ElseIf CInt(ParametersINI.CBButtonArray(CBB_INDX_TYP, BtnIndx)) = BtnTyp.Schedule Then
                                 g_LctnStrng(MLIndx) = Replace(g_LctnStrng(MLIndx), strChngsSubj, "")
                                 strChngsSubj = ""
                             End If
@@ -839,7 +839,7 @@ L0:     ReleaseComObject(ThisDoc)
         'adds the text for a single button line to the email.
         Dim bkMrkNm As String, PstnFlg As Integer, strIndx As String
         strIndx = BtnIndx.ToString
-        PstnFlg = ParametersINI.CBButtonArray(If(LineNumber = "L1", 14, 16), BtnIndx)
+        PstnFlg = ParametersINI.CBButtonArray(If(LineNumber = "L1", CBB_INDX_L1_PSTN, CBB_INDX_L2_PSTN), BtnIndx)
         If PstnFlg = 0 Then
             bkMrkNm = "Btn" + strIndx + LineNumber + "H"
         Else
@@ -847,20 +847,20 @@ L0:     ReleaseComObject(ThisDoc)
         End If
         If LineNumber = "L1" Then
             AddBtnTxtToWrdBody(MyBodyFormat,
-            ParametersINI.CBButtonArray(3, BtnIndx),
-            ParametersINI.CBButtonArray(2, BtnIndx),
-            ParametersINI.CBButtonArray(4, BtnIndx),
-            ParametersINI.CBButtonArray(5, BtnIndx),
-            ParametersINI.CBButtonArray(6, BtnIndx),
-            MyWordDoc, ParametersINI.CBButtonArray(15, BtnIndx), bkMrkNm)
+            ParametersINI.CBButtonArray(CBB_INDX_L1_DO_URL, BtnIndx),
+            ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_BFR, BtnIndx),
+            ParametersINI.CBButtonArray(CBB_INDX_L1_URL_ADRS, BtnIndx),
+            ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, BtnIndx),
+            ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_AFTR, BtnIndx),
+            MyWordDoc, ParametersINI.CBButtonArray(CBB_INDX_L1_FNT_SZ, BtnIndx), bkMrkNm)
         Else
             AddBtnTxtToWrdBody(MyBodyFormat,
-            ParametersINI.CBButtonArray(8, BtnIndx),
-            ParametersINI.CBButtonArray(7, BtnIndx),
-            ParametersINI.CBButtonArray(9, BtnIndx),
-            ParametersINI.CBButtonArray(10, BtnIndx),
-            ParametersINI.CBButtonArray(11, BtnIndx),
-            MyWordDoc, ParametersINI.CBButtonArray(17, BtnIndx), bkMrkNm)
+            ParametersINI.CBButtonArray(CBB_INDX_L2_DO_URL, BtnIndx),
+            ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_BFR, BtnIndx),
+            ParametersINI.CBButtonArray(CBB_INDX_L2_URL_ADRS, BtnIndx),
+            ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, BtnIndx),
+            ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_AFTR, BtnIndx),
+            MyWordDoc, ParametersINI.CBButtonArray(CBB_INDX_L2_FNT_SZ, BtnIndx), bkMrkNm)
         End If
     End Sub
     Private Sub CreateButtonBookMarks(ByVal sBtnIndx As String, ByVal MyWordDoc As Document, ByVal AddL1 As Boolean, ByVal AddL2 As Boolean)
@@ -873,7 +873,7 @@ L0:     ReleaseComObject(ThisDoc)
     ''' </summary>
     Private Sub AddBkMrkLine(ByVal sBtnIndx As String, ByVal LineNumber As String, ByVal MyWordDoc As Document)
         Dim PstnRow As Integer
-        If LineNumber = "L1" Then PstnRow = 14 Else PstnRow = 16
+        If LineNumber = "L1" Then PstnRow = CBB_INDX_L1_PSTN Else PstnRow = CBB_INDX_L2_PSTN
         If CInt(ParametersINI.CBButtonArray(PstnRow, CInt(sBtnIndx))) = 0 Then
             AddBkMrkLnLocation(sBtnIndx, LineNumber, "H", MyWordDoc)
         Else
@@ -1061,7 +1061,7 @@ L0:     ReleaseComObject(ThisDoc)
         Dim blnReturn As Boolean = False
         For Idx As Integer = 0 To UBound(ParametersINI.CBButtonArray, 2)
             'is this button in the group?
-            If (BtnGrp And NumericOnly(ParametersINI.CBButtonArray(12, Idx))) > 0 Then
+            If (BtnGrp And NumericOnly(ParametersINI.CBButtonArray(CBB_INDX_SHW_BTN, Idx))) > 0 Then
                 blnReturn = True
                 Exit For
             End If
@@ -1096,7 +1096,7 @@ L0:     ReleaseComObject(ThisDoc)
     ''' standard button, so both refer to the same column.
     ''' </summary>
     Friend Function CrtAdminBtn(ByVal i As Integer, ByVal BtnId As String) As String
-        Return "<dropDown " + "id = " + ControlChars.Quote + BtnId + "Btn" + CStr(i) + "Adm" + ControlChars.Quote + " label=" & ControlChars.Quote & ParametersINI.CBButtonArray(0, i) & " " & ControlChars.Quote & " getItemCount=" & ControlChars.Quote & "GetItemCount" & ControlChars.Quote & " getSelectedItemIndex =" & ControlChars.Quote & "GetSelectedItem" & ControlChars.Quote & " " + " getItemID=" + ControlChars.Quote & "GetItemID" & ControlChars.Quote & " getItemLabel=" + ControlChars.Quote & "GetItemLabel" & ControlChars.Quote + "  " & " tag=" & ControlChars.Quote & CStr(i) & ControlChars.Quote & " screentip=" + ControlChars.Quote & ParametersINI.CBButtonArray(1, i) & " " + ControlChars.Quote & " onAction=" + ControlChars.Quote & "RbnBtnAdmClck" + ControlChars.Quote + " getVisible=" + ControlChars.Quote + "ShowButtonAdm" + ControlChars.Quote + " image=" + ControlChars.Quote + "btn" + CStr(i) + ControlChars.Quote + " />"
+        Return "<dropDown " + "id = " + ControlChars.Quote + BtnId + "Btn" + CStr(i) + "Adm" + ControlChars.Quote + " label=" & ControlChars.Quote & ParametersINI.CBButtonArray(CBB_INDX_CPTN, i) & " " & ControlChars.Quote & " getItemCount=" & ControlChars.Quote & "GetItemCount" & ControlChars.Quote & " getSelectedItemIndex =" & ControlChars.Quote & "GetSelectedItem" & ControlChars.Quote & " " + " getItemID=" + ControlChars.Quote & "GetItemID" & ControlChars.Quote & " getItemLabel=" + ControlChars.Quote & "GetItemLabel" & ControlChars.Quote + "  " & " tag=" & ControlChars.Quote & CStr(i) & ControlChars.Quote & " screentip=" + ControlChars.Quote & ParametersINI.CBButtonArray(CBB_INDX_TLTP, i) & " " + ControlChars.Quote & " onAction=" + ControlChars.Quote & "RbnBtnAdmClck" + ControlChars.Quote + " getVisible=" + ControlChars.Quote + "ShowButtonAdm" + ControlChars.Quote + " image=" + ControlChars.Quote + "btn" + CStr(i) + ControlChars.Quote + " />"
     End Function
     ''' <summary>
     ''' Collects the current CSPPrmtr0 to 9 and CSPLst0 to 1 parameter values into a new dictionary

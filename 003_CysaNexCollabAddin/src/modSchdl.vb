@@ -301,8 +301,8 @@ Friend Module modSchdl
                         ' breaks in a row both end up as two. Only buttons whose row 13 is 0 or 2
                         ' are processed; rows 4 and 9 hold the URLs for the first and second
                         ' lines.
-                        If CInt(CBButtonArray(13, i)) = 0 Or CInt(CBButtonArray(13, i)) = 2 Then
-                            If CBButtonArray(4, i) <> "" Then
+                        If CInt(CBButtonArray(CBB_INDX_TYP, i)) = BtnTyp.TextHyperlink Or CInt(CBButtonArray(CBB_INDX_TYP, i)) = BtnTyp.WebDialogs Then
+                            If CBButtonArray(CBB_INDX_L1_URL_ADRS, i) <> "" Then
                                 ' put the first line in a variable
                                 FllLnVrbls("L1", i, URLFrst, TxtBfr, TxtTDsply, TxtAftr)
                                 ' FllLnVrbls has just set URLFrst and TxtTDsply for this line;
@@ -311,7 +311,7 @@ Friend Module modSchdl
                                 MailBody = Replace(MailBody, "HYPERLINK " & Chr(34) & URLFrst & Chr(34) & TxtTDsply, URLFrst, 1, -1, CompareMethod.Text)
                             End If
 
-                            If CBButtonArray(9, i) <> "" Then
+                            If CBButtonArray(CBB_INDX_L2_URL_ADRS, i) <> "" Then
                                 ' put the second line in a variable.
                                 FllLnVrbls("L2", i, URLFrst, TxtBfr, TxtTDsply, TxtAftr)
                                 MailBody = Replace(MailBody, "HYPERLINK " & Chr(34) & URLFrst & Chr(34) & TxtTDsply, URLFrst, 1, -1, CompareMethod.Text)
@@ -388,22 +388,22 @@ Friend Module modSchdl
                           ByRef TxtTDsply As String, ByRef TxtAftr As String)
         Select Case Line
             Case "L1"
-                URLAdrs = CBButtonArray(4, Indx)
+                URLAdrs = CBButtonArray(CBB_INDX_L1_URL_ADRS, Indx)
                 URLAdrs = RplcVrbls(URLAdrs, "Text")
-                TxtBfr = CBButtonArray(2, Indx)
+                TxtBfr = CBButtonArray(CBB_INDX_L1_TXT_BFR, Indx)
                 TxtBfr = RplcVrbls(TxtBfr, "Text")
-                TxtAftr = CBButtonArray(6, Indx)
+                TxtAftr = CBButtonArray(CBB_INDX_L1_TXT_AFTR, Indx)
                 TxtAftr = RplcVrbls(TxtAftr, "Text")
-                TxtTDsply = CBButtonArray(5, Indx)
+                TxtTDsply = CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, Indx)
                 TxtTDsply = RplcVrbls(TxtTDsply, "Text")
             Case "L2"
-                URLAdrs = CBButtonArray(9, Indx)
+                URLAdrs = CBButtonArray(CBB_INDX_L2_URL_ADRS, Indx)
                 URLAdrs = RplcVrbls(URLAdrs, "Text")
-                TxtBfr = CBButtonArray(7, Indx)
+                TxtBfr = CBButtonArray(CBB_INDX_L2_TXT_BFR, Indx)
                 TxtBfr = RplcVrbls(TxtBfr, "Text")
-                TxtAftr = CBButtonArray(11, Indx)
+                TxtAftr = CBButtonArray(CBB_INDX_L2_TXT_AFTR, Indx)
                 TxtAftr = RplcVrbls(TxtAftr, "Text")
-                TxtTDsply = CBButtonArray(10, Indx)
+                TxtTDsply = CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, Indx)
                 TxtTDsply = RplcVrbls(TxtTDsply, "Text")
         End Select
     End Sub
@@ -423,7 +423,7 @@ Friend Module modSchdl
             g_objSchdl = New clsSchdl
 
             With g_objSchdl
-                .Lctn = ParametersINI.CBButtonArray(19, BtnIndx)
+                .Lctn = ParametersINI.CBButtonArray(CBBIndxApntmntLctn, BtnIndx)
                 .BtnInstncId = BtnInstncId
                 .BtnIndx = BtnIndx
             End With

@@ -85,7 +85,7 @@ Module modStUp
         Dim LctnLblVrbls As Integer
         Dim HghtTxbs As Integer
         Dim TpLnLft As Integer
-        Dim VrsnStr As String = ""
+        Dim ShwPrflOptn As String = ""
 
         ' OLUserName serves as a scratch buffer for every getPrmtr read in this method, and here
         ' it holds the EditAccess setting. Editing is enabled only when that setting is exactly
@@ -286,11 +286,11 @@ Module modStUp
             Next LstCntr
 
             ' moved out of edit access loop
-            If g_OLVrsn >= 12 Then
-                Call getPrmtr("ShwPrflOptnChkBx", VrsnStr)
+            If g_OLVrsn >= OlVrsn.OL2007 Then
+                Call getPrmtr("ShwPrflOptnChkBx", ShwPrflOptn)
                 ' The checkbox is added only when ShwPrflOptnChkBx is "1" and g_ShowProfileBtn is
                 ' currently False.
-                If VrsnStr = CStr(1) AndAlso g_ShowProfileBtn = False Then
+                If ShwPrflOptn = CStr(1) AndAlso g_ShowProfileBtn = False Then
                     'display the In Edit mode settings
                     OLUserName = getPrmtr("PrflOptnChkBxLbl", "")
                     ' moved checkbox creation inside of if block

@@ -71,7 +71,7 @@ Module modWbDlgs
             ' new until the item shows a stored code.
             g_objWD = New clsWD
 
-            g_objWD.PrmntPrtcpntCd = CBButtonArray(18, BtnIndx)
+            g_objWD.PrmntPrtcpntCd = CBButtonArray(CBBIndxPrtcpntCd, BtnIndx)
 
             g_objWD.PrtcpntCdIndx = 0
             g_objWD.BtnInstncId = BtnInstncId

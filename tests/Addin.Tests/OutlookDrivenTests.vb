@@ -4,13 +4,13 @@ Imports Microsoft.Office.Core
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 ''' <summary>
-''' The add-in's joins and slips of issue 7, driven as Outlook drives them: ribbon clicks through
+''' The add-in, driven as Outlook drives it: ribbon clicks through
 ''' Connect.RbnBtnClck, item Send/Close and inspector command-bar clicks raised on the Outlook
 ''' stand-in. Settings are a copy of the shipped "Collaboration Addin" folder (ShippedSettings).
 ''' A timer answers the modal dialogs: each frmSchdl shown gets the next click of qClcks, and each
 ''' message box is noted in lstMsgs and closed.
 ''' </summary>
-Public Class AddinSlipsTests
+Public Class OutlookDrivenTests
     Implements IDisposable
 
     Private ReadOnly qClcks As New Queue(Of String)
@@ -68,7 +68,7 @@ Public Class AddinSlipsTests
     <Fact>
     Public Sub ScheduleRemoveTakesLocationOutAndSendCarriesInvitation()
         Const intSchdl As Integer = 1
-        ParametersINI.CBButtonArray(19, intSchdl) = "Room 42"
+        ParametersINI.CBButtonArray(ParametersINI.CBBIndxApntmntLctn, intSchdl) = "Room 42"
         m_oApp = New Outlook.Application("14.0.0.7000")
         qClcks.Enqueue("cmdOK")
         Dim oMail As Outlook.MailItem = OpenAndClick(Outlook.OlItemType.olMailItem, intSchdl)
@@ -86,12 +86,12 @@ Public Class AddinSlipsTests
 
     <Fact>
     Public Sub Outlook2003CommandBarsShowGroupCaptionAndInsertBothLines()
-        ParametersINI.CBButtonArray(8, 0) = "1"
-        ParametersINI.CBButtonArray(9, 0) = "http://www.example.com/line2"
-        ParametersINI.CBButtonArray(10, 0) = "Line 2"
-        ParametersINI.CBButtonArray(15, 0) = "1"
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L2_DO_URL, 0) = "1"
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L2_URL_ADRS, 0) = "http://www.example.com/line2"
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L2_TXT_TO_DSPLY, 0) = "Line 2"
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L1_FNT_SZ, 0) = "1"
         Parameters.SetPrmtr("CBExplr", "1")
-        For intBtn As Integer = 0 To 4 : ParametersINI.CBButtonArray(12, intBtn) = "3" : Next ' no button in the custom group
+        For intBtn As Integer = 0 To 4 : ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_SHW_BTN, intBtn) = "3" : Next ' no button in the custom group
         m_oApp = New Outlook.Application("11.0.0.8312")
         g_OLVrsn = 11
         g_OECmdBrNm = Parameters.GetPrmtr("OECmdBrNm")
@@ -122,8 +122,8 @@ Public Class AddinSlipsTests
     ''' </summary>
     <Fact>
     Public Sub PlainTextBodyPlacesLine2ByItsRowAndClearsOnlyRememberedText()
-        ParametersINI.CBButtonArray(16, 0) = "1"
-        ParametersINI.CBButtonArray(17, 0) = "0"
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L2_PSTN, 0) = "1"
+        ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_L2_FNT_SZ, 0) = "0"
         g_LineChanges = g_ADD
         Dim strBdy As String = "Hello"
         EditTextBody(strBdy, "", "", "Logo", "", "Second line", 0, 0)
