@@ -161,11 +161,11 @@ Module CollaborationFormHandlers
             Select Case GetPrmtrInt("PrflBtnRadio")
                 ' Values other than 0, 1 or 2 match no case and leave all three radio buttons as
                 ' they were.
-                Case 0
+                Case PrflBtnRadio.Standard
                     .radStandard.Checked = True
-                Case 1
+                Case PrflBtnRadio.Profile
                     .radProfile.Checked = True
-                Case 2
+                Case PrflBtnRadio.UserChoice
                     .radUserChoice.Checked = True
                     ' The show-profile checkbox is set only in the user-choice case; CBool turns
                     ' any non-zero ShwPrflBtn into True.
@@ -520,9 +520,6 @@ Module CollaborationFormHandlers
     Friend Sub ON_grdGroupLocations_CellContentClick(ByVal RowIndex As Integer, ByVal ColumnIndex As Integer)
         'If the cell calling this sub is a checkbox update the check state of the other checkbox in 
         ' the next or previous row.
-        Dim colcntr As Integer
-
-        colcntr = 1 ' cross reference the group rows
         With ofrmCstmzCB
             Select Case RowIndex
                 Case 5, 8
@@ -546,21 +543,21 @@ Module CollaborationFormHandlers
     ''' controls rows 8 and 9, which are the same pairs the click handler keeps opposite.
     ''' </summary>
     Friend Sub EnableTabRows(ByVal RowIndex As Integer)
-        Dim ChkCell, SGBLCell, EBABLCell As DataGridViewCell
-        Dim SGBL, i, ptListRow, dataGridRow As Integer
-        ptListRow = RowIndex
-        dataGridRow = RowIndex + 1
-        SGBL = RowIndex + 2 'Enable/Disable Row
+        Dim TbCell, OpnEmlCell, OpnApntmntCell As DataGridViewCell
+        Dim OpnApntmntRow, i, TbRow, OpnEmlRow As Integer
+        TbRow = RowIndex
+        OpnEmlRow = RowIndex + 1
+        OpnApntmntRow = RowIndex + 2 'Enable/Disable Row
         With ofrmCstmzCB
             ' Column 0 is left alone, so only columns 1 to 3 follow the tab row's checkboxes.
             For i = 1 To 3
-                ChkCell = .grdGroupLocations.Rows(ptListRow).Cells(i)
-                SGBLCell = .grdGroupLocations.Rows(dataGridRow).Cells(i)
-                EBABLCell = .grdGroupLocations.Rows(SGBL).Cells(i)
+                TbCell = .grdGroupLocations.Rows(TbRow).Cells(i)
+                OpnEmlCell = .grdGroupLocations.Rows(OpnEmlRow).Cells(i)
+                OpnApntmntCell = .grdGroupLocations.Rows(OpnApntmntRow).Cells(i)
                 ' Both cells in a column take the same enabled state, read from the tab row's
                 ' edited value so the click just made counts.
-                EnableCell(SGBLCell, CBool(ChkCell.EditedFormattedValue))
-                EnableCell(EBABLCell, CBool(ChkCell.EditedFormattedValue))
+                EnableCell(OpnEmlCell, CBool(TbCell.EditedFormattedValue))
+                EnableCell(OpnApntmntCell, CBool(TbCell.EditedFormattedValue))
             Next
         End With
     End Sub

@@ -63,8 +63,7 @@ Friend Class LogoForm
         ' Example: typing 'a' gives 97; if ValidChar accepts it, it is written back unchanged as
         ' Chr(97).
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        Dim Result As Boolean = ValidChar(KeyAscii)
-        If Not Result Then
+        If Not ValidChar(KeyAscii) Then
             ' Zero marks a rejected key. It becomes Chr(0) below, and Handled then stops the text
             ' box from inserting anything.
             KeyAscii = 0
@@ -96,8 +95,7 @@ Friend Class LogoForm
     ''' </summary>
     Private Sub txtDsplyLogoHprlnk_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtDsplyLogoHprlnk.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        Dim Result As Boolean = ValidChar(KeyAscii)
-        If Not Result Then
+        If Not ValidChar(KeyAscii) Then
             KeyAscii = 0
             Beep()
         End If
@@ -124,8 +122,7 @@ Friend Class LogoForm
     ''' </summary>
     Private Sub txtDsplyLogoTxt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtDsplyLogoTxt.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        Dim Result As Boolean = ValidChar(KeyAscii)
-        If Not Result Then
+        If Not ValidChar(KeyAscii) Then
             KeyAscii = 0
             Beep()
         End If
@@ -153,8 +150,7 @@ Friend Class LogoForm
     ''' </summary>
     Private Sub txtLogoFlNm_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtLogoFlNm.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        Dim Result As Boolean = ValidChar(KeyAscii)
-        If Not Result Then
+        If Not ValidChar(KeyAscii) Then
             KeyAscii = 0
             Beep()
         End If
@@ -181,8 +177,7 @@ Friend Class LogoForm
     ''' </summary>
     Private Sub TxtLogoHprlnk_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles TxtLogoHprlnk.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        Dim Result As Boolean = ValidChar(KeyAscii)
-        If Not Result Then
+        If Not ValidChar(KeyAscii) Then
             KeyAscii = 0
             Beep()
         End If
@@ -210,8 +205,7 @@ Friend Class LogoForm
     ''' </summary>
     Private Sub txtLogoTxt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtLogoTxt.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        Dim Result As Boolean = ValidChar(KeyAscii)
-        If Not Result Then
+        If Not ValidChar(KeyAscii) Then
             KeyAscii = 0
             Beep()
         End If

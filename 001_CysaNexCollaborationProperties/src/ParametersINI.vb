@@ -326,8 +326,6 @@ Module ParametersINI
 
     ' Retrieves the path to the configuration file
     Public Function GetIniFilePath() As Boolean
-        Dim FirstParam As String = ""
-
         GetIniFilePath = False
 
 
@@ -452,16 +450,16 @@ Module ParametersINI
             For lCntr = 0 To UBound(CBButtonArray, 2)
                 Select Case CInt(CBButtonArray(CBB_INDX_SHW_BTN, lCntr))
                     Case 1
-                        If CInt(CBButtonArray(CBB_INDX_TYP, lCntr)) <> 1 Then
-                            CBButtonArray(CBB_INDX_SHW_BTN, lCntr) = CStr(3)
+                        If CInt(CBButtonArray(CBB_INDX_TYP, lCntr)) <> BtnTyp.Schedule Then
+                            CBButtonArray(CBB_INDX_SHW_BTN, lCntr) = "3"
                         Else
-                            CBButtonArray(CBB_INDX_SHW_BTN, lCntr) = CStr(1)
+                            CBButtonArray(CBB_INDX_SHW_BTN, lCntr) = "1"
                         End If
                     Case 2
-                        CBButtonArray(CBB_INDX_SHW_BTN, lCntr) = CStr(1)
+                        CBButtonArray(CBB_INDX_SHW_BTN, lCntr) = "1"
                     Case 3
-                        If CInt(CBButtonArray(CBB_INDX_TYP, lCntr)) <> 1 Then
-                            CBButtonArray(CBB_INDX_SHW_BTN, lCntr) = CStr(2)
+                        If CInt(CBButtonArray(CBB_INDX_TYP, lCntr)) <> BtnTyp.Schedule Then
+                            CBButtonArray(CBB_INDX_SHW_BTN, lCntr) = "2"
                         End If
                 End Select
             Next

@@ -220,9 +220,9 @@ Public Class clsProfileCollection
     ''' Builds the template from a fresh clsProfiles, so the loaded profiles play no part in it.
     ''' </summary>
     Public Function getProfileTemplate() As clsProfile
-        Dim m_objProfiles As New clsProfiles
+        Dim objProfiles As New clsProfiles
 
-        getProfileTemplate = m_objProfiles.getProfileTemplate()
+        getProfileTemplate = objProfiles.getProfileTemplate()
     End Function
 #End Region
 

@@ -163,7 +163,7 @@ Partial Public Class frmCstmzBtns
 
         'show the welcome form using the current welcome text
 
-        Dim prmtrNm As String = "WlcmTxt", aString As String = "", oldWelcomeMsg As String = Parameters.GetPrmtr(prmtrNm, aString)   'save the old welcome text
+        Dim oldWelcomeMsg As String = Parameters.GetPrmtr("WlcmTxt")   'save the old welcome text
 
         'if it is not already equal set this one in as the welcome text
 

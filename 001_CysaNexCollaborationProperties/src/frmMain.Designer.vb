@@ -42,10 +42,10 @@ Partial Class frmMain
         Me.cmdChngMsg = New System.Windows.Forms.Button()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.grpCstmURL = New System.Windows.Forms.GroupBox()
-        Me.Command1 = New System.Windows.Forms.Button()
+        Me.cmdChngURL = New System.Windows.Forms.Button()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.grpMsclns = New System.Windows.Forms.GroupBox()
-        Me.Command2 = New System.Windows.Forms.Button()
+        Me.cmdChngMsclns = New System.Windows.Forms.Button()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.grpAbt = New System.Windows.Forms.GroupBox()
         Me.Panel1 = New System.Windows.Forms.Panel()
@@ -260,7 +260,7 @@ Partial Class frmMain
         '
         'grpCstmURL
         '
-        Me.grpCstmURL.Controls.Add(Me.Command1)
+        Me.grpCstmURL.Controls.Add(Me.cmdChngURL)
         Me.grpCstmURL.Controls.Add(Me.Label5)
         Me.grpCstmURL.Location = New System.Drawing.Point(12, 336)
         Me.grpCstmURL.Name = "grpCstmURL"
@@ -269,14 +269,14 @@ Partial Class frmMain
         Me.grpCstmURL.TabStop = False
         Me.grpCstmURL.Text = "Customization URL "
         '
-        'Command1
+        'cmdChngURL
         '
-        Me.Command1.Location = New System.Drawing.Point(412, 19)
-        Me.Command1.Name = "Command1"
-        Me.Command1.Size = New System.Drawing.Size(120, 23)
-        Me.Command1.TabIndex = 1
-        Me.Command1.Text = "Change the URL..."
-        Me.Command1.UseVisualStyleBackColor = True
+        Me.cmdChngURL.Location = New System.Drawing.Point(412, 19)
+        Me.cmdChngURL.Name = "cmdChngURL"
+        Me.cmdChngURL.Size = New System.Drawing.Size(120, 23)
+        Me.cmdChngURL.TabIndex = 1
+        Me.cmdChngURL.Text = "Change the URL..."
+        Me.cmdChngURL.UseVisualStyleBackColor = True
         '
         'Label5
         '
@@ -289,7 +289,7 @@ Partial Class frmMain
         '
         'grpMsclns
         '
-        Me.grpMsclns.Controls.Add(Me.Command2)
+        Me.grpMsclns.Controls.Add(Me.cmdChngMsclns)
         Me.grpMsclns.Controls.Add(Me.Label6)
         Me.grpMsclns.Location = New System.Drawing.Point(13, 393)
         Me.grpMsclns.Name = "grpMsclns"
@@ -298,14 +298,14 @@ Partial Class frmMain
         Me.grpMsclns.TabStop = False
         Me.grpMsclns.Text = "Miscellaneous  "
         '
-        'Command2
+        'cmdChngMsclns
         '
-        Me.Command2.Location = New System.Drawing.Point(386, 16)
-        Me.Command2.Name = "Command2"
-        Me.Command2.Size = New System.Drawing.Size(145, 23)
-        Me.Command2.TabIndex = 1
-        Me.Command2.Text = "Change Miscellaneous ..."
-        Me.Command2.UseVisualStyleBackColor = True
+        Me.cmdChngMsclns.Location = New System.Drawing.Point(386, 16)
+        Me.cmdChngMsclns.Name = "cmdChngMsclns"
+        Me.cmdChngMsclns.Size = New System.Drawing.Size(145, 23)
+        Me.cmdChngMsclns.TabIndex = 1
+        Me.cmdChngMsclns.Text = "Change Miscellaneous ..."
+        Me.cmdChngMsclns.UseVisualStyleBackColor = True
         '
         'Label6
         '
@@ -463,10 +463,10 @@ Partial Class frmMain
     Friend WithEvents cmdChngMsg As System.Windows.Forms.Button
     Friend WithEvents grpCstmURL As System.Windows.Forms.GroupBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents Command1 As System.Windows.Forms.Button
+    Friend WithEvents cmdChngURL As System.Windows.Forms.Button
     Friend WithEvents grpMsclns As System.Windows.Forms.GroupBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents Command2 As System.Windows.Forms.Button
+    Friend WithEvents cmdChngMsclns As System.Windows.Forms.Button
     Friend WithEvents grpAbt As System.Windows.Forms.GroupBox
     Friend WithEvents pctLogo As System.Windows.Forms.PictureBox
     Friend WithEvents lblVrsn As System.Windows.Forms.Label

@@ -57,7 +57,7 @@ Friend Class frmMain
         Call Parameters.GetPrmtr("RnStUp", l_str)
         If l_str = "1" Then
             For i_indx = 0 To UBound(CBButtonArray, 2)
-                If CBButtonArray(13, i_indx) = 4 Then l_rs = True
+                If CBButtonArray(CBB_INDX_TYP, i_indx) = BtnTyp.Setup Then l_rs = True
             Next i_indx
             If l_rs = False Then Call Parameters.SetPrmtr("RnStUp", "0") : ParametersINI.UpdateData() 'clears run setup repair
         End If
@@ -72,12 +72,12 @@ Friend Class frmMain
         mdlCollabCustom.ofrmCstmzLcns.ShowDialog()
 	End Sub
 	
-    Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
+    Private Sub cmdChngURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChngURL.Click
         mdlCollabCustom.ofrmCstmzUrl = New UrlForm()
         mdlCollabCustom.ofrmCstmzUrl.ShowDialog()
 	End Sub
 	
-    Private Sub Command2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command2.Click
+    Private Sub cmdChngMsclns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChngMsclns.Click
         mdlCollabCustom.ofrmCstmzST = New SeparatorTextForm()
         mdlCollabCustom.ofrmCstmzST.ShowDialog()
 	End Sub
@@ -193,10 +193,10 @@ Friend Class frmMain
         Me.Height = Me.cmdDone.Top + Me.cmdDone.Height + 45
 	
         ' Figure out which is the host button for the collaboration addin, will be used to enable it.
-        For i_indx = 0 To 4
+        For i_indx = 0 To g_MAX_BTN_INDX
             ' Takes the first of columns 0 to 4 whose row 23 is 1. If none matches, g_AdminBtnIndx
             ' keeps whatever value it already had.
-            If CBButtonArray(23, i_indx) = 1 Then
+            If CBButtonArray(CBB_INDX_STYLE, i_indx) = BtnStyle.Profile Then
                 g_AdminBtnIndx = i_indx
                 Exit For
             End If
@@ -207,7 +207,7 @@ Friend Class frmMain
     ''' <summary>
     ''' This button is visible only in the full vendor view, since the reseller branch hides it.
     ''' </summary>
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGlblStngs.Click
+    Private Sub btnGlblStngs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGlblStngs.Click
         mdlCollabCustom.ofrmCstmzGlblBtnVlus = New GlobalButtonValuesForm()
         mdlCollabCustom.ofrmCstmzGlblBtnVlus.ShowDialog()
 

@@ -28,7 +28,7 @@ Partial Class frmMsg
         Me.lblMsg = New System.Windows.Forms.Label()
         Me.pctrCrtcl = New System.Windows.Forms.PictureBox()
         Me.pctrInfrmtn = New System.Windows.Forms.PictureBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.Copy_Button = New System.Windows.Forms.Button()
         CType(Me.pctrCrtcl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pctrInfrmtn, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -86,14 +86,14 @@ Partial Class frmMsg
         Me.pctrInfrmtn.TabStop = False
         Me.pctrInfrmtn.Visible = False
         '
-        'Button1
+        'Copy_Button
         '
-        Me.Button1.Location = New System.Drawing.Point(640, 38)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(103, 23)
-        Me.Button1.TabIndex = 4
-        Me.Button1.Text = "Copy to ClipBoard"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.Copy_Button.Location = New System.Drawing.Point(640, 38)
+        Me.Copy_Button.Name = "Copy_Button"
+        Me.Copy_Button.Size = New System.Drawing.Size(103, 23)
+        Me.Copy_Button.TabIndex = 4
+        Me.Copy_Button.Text = "Copy to ClipBoard"
+        Me.Copy_Button.UseVisualStyleBackColor = True
         '
         'frmMsg
         '
@@ -105,7 +105,7 @@ Partial Class frmMsg
         Me.ClientSize = New System.Drawing.Size(792, 52)
         Me.Controls.Add(Me.Cancel_Button)
         Me.Controls.Add(Me.OK_Button)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.Copy_Button)
         Me.Controls.Add(Me.pctrInfrmtn)
         Me.Controls.Add(Me.pctrCrtcl)
         Me.Controls.Add(Me.lblMsg)
@@ -129,6 +129,6 @@ Partial Class frmMsg
     Friend WithEvents lblMsg As System.Windows.Forms.Label
     Friend WithEvents pctrCrtcl As System.Windows.Forms.PictureBox
     Friend WithEvents pctrInfrmtn As System.Windows.Forms.PictureBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Copy_Button As System.Windows.Forms.Button
 
 End Class

@@ -41,8 +41,8 @@ Friend Class frmMsg
         pctrInfrmtn.Visible = False
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, _
-                              ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Copy_Button_Click(ByVal sender As System.Object, _
+                              ByVal e As System.EventArgs) Handles Copy_Button.Click
 
         ' Passing True keeps the text on the clipboard after this process exits.
         Clipboard.SetDataObject(lblMsg.Text, True)

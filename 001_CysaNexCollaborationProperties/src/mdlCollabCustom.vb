@@ -46,7 +46,7 @@ Module mdlCollabCustom
     ''' <summary>Control if Profile DropDown button on the Outlook Ribbon is displayed or not.</summary>
     Friend g_ShowProfileBtn As Boolean = False
     ''' <summary>Version of Office (number) </summary>
-    Public g_OLVrsn As Integer = 14
+    Public g_OLVrsn As Integer = OlVrsn.OL2010
 
     ''' <summary>Validate the values typed in for some fields</summary>
     ''' <returns>**True** if all validations passed; **False** if not.</returns>
@@ -430,15 +430,15 @@ Module mdlCollabCustom
                         ' writes 1, 1, 0. UserChoice writes 2, then ShwPrflBtn from
                         ' chkShowProfileButton, then 1. If no radio is checked, none of the three
                         ' keys is written.
-                        SetPrmtr("PrflBtnRadio", CStr(0))
+                        SetPrmtr("PrflBtnRadio", CStr(PrflBtnRadio.Standard))
                         SetPrmtr("ShwPrflBtn", CStr(0))
                         SetPrmtr("ShwPrflOptnChkBx", CStr(0))
                     ElseIf .radProfile.Checked Then
-                        SetPrmtr("PrflBtnRadio", CStr(1))
+                        SetPrmtr("PrflBtnRadio", CStr(PrflBtnRadio.Profile))
                         SetPrmtr("ShwPrflBtn", CStr(1))
                         SetPrmtr("ShwPrflOptnChkBx", CStr(0))
                     ElseIf .radUserChoice.Checked Then
-                        SetPrmtr("PrflBtnRadio", CStr(2))
+                        SetPrmtr("PrflBtnRadio", CStr(PrflBtnRadio.UserChoice))
                         If .chkShowProfileButton.Checked Then
                             SetPrmtr("ShwPrflBtn", CStr(1))
                         Else
@@ -536,10 +536,7 @@ Module mdlCollabCustom
     ''' <returns>**True** implies that startup code was run successfully. </returns>
     Function CSPCstmStUp(ByVal thsfrm As frmStUp) As Boolean
         ' Always returns True.
-        Dim blnStUpReturnVal As Boolean = True
-
-
-        Return blnStUpReturnVal
+        Return True
     End Function
 
     ''' <summary>Custom processing of the setup form's results.</summary>

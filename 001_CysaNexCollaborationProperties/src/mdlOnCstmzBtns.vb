@@ -139,16 +139,16 @@ Module mdlOnCstmzBtns
                 ' Rows 21 and 20 hold the edit-caption and select-type flags. Their check boxes
                 ' are loaded but hidden, so ToBtnArray writes the same values back to rows 21 and
                 ' 20 unchanged.
-                .chkEdtCptnTltp.CheckState = NumericOnly(ParametersINI.CBButtonArray(21, g_Btn))
-                .chkSlctTyp.CheckState = NumericOnly(ParametersINI.CBButtonArray(20, g_Btn))
+                .chkEdtCptnTltp.CheckState = NumericOnly(ParametersINI.CBButtonArray(CBBIndxEdtCptnTltp, g_Btn))
+                .chkSlctTyp.CheckState = NumericOnly(ParametersINI.CBButtonArray(CBBIndxSlctTyp, g_Btn))
                 .cmdAdvncd.Visible = False
                 .chkEdtCptnTltp.Visible = False
                 .chkSlctTyp.Visible = False
                 ' Caption and tooltip stay editable only when row 21 is exactly "1". The type
                 ' frame shows only when row 20 is "1".
-                .txtCptn.Enabled = ParametersINI.CBButtonArray(21, g_Btn) = "1"
-                .txtTltp.Enabled = ParametersINI.CBButtonArray(21, g_Btn) = "1"
-                .frmTyp.Visible = ParametersINI.CBButtonArray(20, g_Btn) = "1"
+                .txtCptn.Enabled = ParametersINI.CBButtonArray(CBBIndxEdtCptnTltp, g_Btn) = "1"
+                .txtTltp.Enabled = ParametersINI.CBButtonArray(CBBIndxEdtCptnTltp, g_Btn) = "1"
+                .frmTyp.Visible = ParametersINI.CBButtonArray(CBBIndxSlctTyp, g_Btn) = "1"
                 .grpBtnGrps.Visible = False
                 .grpBtnStyle.Visible = False
 
@@ -156,17 +156,17 @@ Module mdlOnCstmzBtns
                 ' defined, 4 setup. ToBtnArray maps the radio buttons back to the same codes, and
                 ' on_rdo_CheckedChanged takes the same numbers as its Indx. Only type 2 shows the
                 ' advanced button. A code outside 0 to 4 checks no radio button.
-                lType = NumericOnly(ParametersINI.CBButtonArray(13, g_Btn))
+                lType = NumericOnly(ParametersINI.CBButtonArray(CBB_INDX_TYP, g_Btn))
                 Select Case lType
-                    Case 3
+                    Case BtnTyp.CSP
                         .rdoCSPDefined.Checked = True
-                    Case 1
+                    Case BtnTyp.Schedule
                         .rdoSchedule.Checked = True
-                    Case 4
+                    Case BtnTyp.Setup
                         .rdoSetup.Checked = True
-                    Case 0
+                    Case BtnTyp.TextHyperlink
                         .rdoTextHyperlink.Checked = True
-                    Case 2
+                    Case BtnTyp.WebDialogs
                         .cmdAdvncd.Visible = True
                         .rdoWebDialogs.Checked = True
                 End Select
@@ -174,7 +174,7 @@ Module mdlOnCstmzBtns
                 ' Admin style needs both a nonzero row 23 and g_Btn equal to g_AdminBtnIndx. A
                 ' nonzero flag on any other button still loads as standard. For example, with
                 ' g_AdminBtnIndx = 1, editing button 2 whose row 23 is 1 selects standard.
-                If NumericOnly(ParametersINI.CBButtonArray(23, g_Btn)) = 0 Then
+                If NumericOnly(ParametersINI.CBButtonArray(CBB_INDX_STYLE, g_Btn)) = 0 Then
                     .optStyleStndrd.Checked = True
                 ElseIf g_AdminBtnIndx = g_Btn Then
                     .optStyleAdmin.Checked = True
@@ -183,12 +183,12 @@ Module mdlOnCstmzBtns
                 End If
 
                 ofrmCstmzBtns.Width = 775 * ofrmCstmzBtns.CurrentAutoScaleDimensions.Width / 6
-                .txtCptn.Text = ParametersINI.CBButtonArray(0, g_Btn)
-                .txtTltp.Text = ParametersINI.CBButtonArray(1, g_Btn)
+                .txtCptn.Text = ParametersINI.CBButtonArray(CBB_INDX_CPTN, g_Btn)
+                .txtTltp.Text = ParametersINI.CBButtonArray(CBB_INDX_TLTP, g_Btn)
                 ' Row 12 is a group bit mask: bit 1 for group 1, bit 2 for group 2, bit 4 for
                 ' group 3. For example, 5 checks groups 1 and 3, since 5 And 1 = 1, (5 And 2)/2 =
                 ' 0 and (5 And 4)/4 = 1. ToBtnArray rebuilds the mask the same way.
-                lPos = NumericOnly(ParametersINI.CBButtonArray(12, g_Btn))
+                lPos = NumericOnly(ParametersINI.CBButtonArray(CBB_INDX_SHW_BTN, g_Btn))
                 .GroupCheckBox1.CheckState = lPos And 1
                 .GroupCheckBox2.CheckState = (lPos And 2) / 2
                 .GroupCheckBox3.CheckState = (lPos And 4) / 4
@@ -197,8 +197,8 @@ Module mdlOnCstmzBtns
                 .GroupCheckBox1.Text = Parameters.GetPrmtr("Group 1 Label")
                 .GroupCheckBox2.Text = Parameters.GetPrmtr("Group 2 Label")
                 .GroupCheckBox3.Text = Parameters.GetPrmtr("Group 3 Label")
-                .txtPrtcpntCd.Text = ParametersINI.CBButtonArray(18, g_Btn)
-                .txtLctn.Text = ParametersINI.CBButtonArray(19, g_Btn)
+                .txtPrtcpntCd.Text = ParametersINI.CBButtonArray(CBBIndxPrtcpntCd, g_Btn)
+                .txtLctn.Text = ParametersINI.CBButtonArray(CBBIndxApntmntLctn, g_Btn)
             End With
         End If
 
@@ -243,14 +243,14 @@ Module mdlOnCstmzBtns
             Select Case Indx
                 ' Types 0 and 2 share the two text and hyperlink line frames. Type 2 hides the
                 ' below-logo and fine print options and shows the web dialogs frame instead.
-                Case 0, 2
+                Case BtnTyp.TextHyperlink, BtnTyp.WebDialogs
 
                     .grpTextHyperlink1.Visible = True
                     .grpTextHyperlink2.Visible = True
                     .frmLctn.Visible = True
-                    .BelowLogoCheckBox0.CheckState = NumericOnly(ParametersINI.CBButtonArray(14, g_Btn))
-                    .FinePrintCheckBox0.CheckState = NumericOnly(ParametersINI.CBButtonArray(15, g_Btn))
-                    Call ToBtnTxtFld(ofrmCstmzBtns, 0, 2, 5, 6, 4, 3)
+                    .BelowLogoCheckBox0.CheckState = NumericOnly(ParametersINI.CBButtonArray(CBB_INDX_L1_PSTN, g_Btn))
+                    .FinePrintCheckBox0.CheckState = NumericOnly(ParametersINI.CBButtonArray(CBB_INDX_L1_FNT_SZ, g_Btn))
+                    Call ToBtnTxtFld(ofrmCstmzBtns, 0, CBB_INDX_L1_TXT_BFR, CBB_INDX_L1_TXT_TO_DSPLY, CBB_INDX_L1_TXT_AFTR, CBB_INDX_L1_URL_ADRS, CBB_INDX_L1_DO_URL)
                     If Indx = 2 Then
                         .BelowLogoCheckBox0.Visible = False
                         .FinePrintCheckBox0.Visible = False
@@ -261,10 +261,10 @@ Module mdlOnCstmzBtns
                         .frmWD.Visible = False
                     End If
 
-                    .BelowLogoCheckBox1.CheckState = NumericOnly(ParametersINI.CBButtonArray(16, g_Btn))
-                    .FinePrintCheckBox1.CheckState = NumericOnly(ParametersINI.CBButtonArray(17, g_Btn))
+                    .BelowLogoCheckBox1.CheckState = NumericOnly(ParametersINI.CBButtonArray(CBB_INDX_L2_PSTN, g_Btn))
+                    .FinePrintCheckBox1.CheckState = NumericOnly(ParametersINI.CBButtonArray(CBB_INDX_L2_FNT_SZ, g_Btn))
 
-                    Call ToBtnTxtFld(ofrmCstmzBtns, 1, 7, 10, 11, 9, 8)
+                    Call ToBtnTxtFld(ofrmCstmzBtns, 1, CBB_INDX_L2_TXT_BFR, CBB_INDX_L2_TXT_TO_DSPLY, CBB_INDX_L2_TXT_AFTR, CBB_INDX_L2_URL_ADRS, CBB_INDX_L2_DO_URL)
                     If Indx = 2 Then
                         .BelowLogoCheckBox1.Visible = False
                         .FinePrintCheckBox1.Visible = False
@@ -292,7 +292,7 @@ Module mdlOnCstmzBtns
                     ' -- Method (Radio Buttons)
                     ' -- Location
                     '**************************************************************************************************
-                Case 1
+                Case BtnTyp.Schedule
                     ' The schedule layout stacks the location frame, then the group and style
                     ' boxes side by side, then the schedule text, each 2 pixels below the one
                     ' before.
@@ -307,7 +307,7 @@ Module mdlOnCstmzBtns
 
                     ' Stored text keeps its line breaks as "#NewLine#" markers, which ToBtnArray
                     ' writes. Here they become real CRLFs for the multi-line box.
-                    .txtSchdlTxt.Text = Replace(ParametersINI.CBButtonArray(2, g_Btn), "#NewLine#", vbCrLf)
+                    .txtSchdlTxt.Text = Replace(ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_BFR, g_Btn), "#NewLine#", vbCrLf)
                     .cmdOK.Top = .frmSchdlTxt.Top + .frmSchdlTxt.Height + 2
                     .cmdCancel.Top = .cmdOK.Top
                     .cmdAdvncd.Top = .cmdOK.Top
@@ -321,7 +321,7 @@ Module mdlOnCstmzBtns
                     ' -- Method (Radio Buttons)
                     ' -- Location
                     '***********************************************************************************************
-                Case 3
+                Case BtnTyp.CSP
                     ' The groups go directly under the appearance frame and the button ID frame
                     ' under the groups. OK is placed at a fixed top of 600 rather than following
                     ' the frames.
@@ -330,14 +330,14 @@ Module mdlOnCstmzBtns
                     .frmCspBtnID.Visible = True
                     .frmCspBtnID.Top = .grpBtnGrps.Top + .grpBtnGrps.Height + 2
                     .frmCspBtnID.Left = 2
-                    .txtCspBtnID.Text = ParametersINI.CBButtonArray(22, g_Btn)
+                    .txtCspBtnID.Text = ParametersINI.CBButtonArray(CBBIndxCspCstmID, g_Btn)
 
                     .cmdOK.Top = 600
                     .cmdCancel.Top = .cmdOK.Top
                     .cmdAdvncd.Top = .cmdOK.Top
                     .Height = .cmdOK.Top + 64
 
-                Case 4
+                Case BtnTyp.Setup
                     '  ************************************************************************************
                     ' Frames that are visible for Setup option
                     ' -- Appearance
@@ -600,94 +600,94 @@ Module mdlOnCstmzBtns
         With mdlCollabCustom.ofrmCstmzBtns
             ' If no type radio button is checked, row 13 keeps its previous value.
             If .rdoCSPDefined.Checked Then
-                ParametersINI.CBButtonArray(13, g_Btn) = 3
+                ParametersINI.CBButtonArray(CBB_INDX_TYP, g_Btn) = BtnTyp.CSP
             ElseIf .rdoSchedule.Checked Then
-                ParametersINI.CBButtonArray(13, g_Btn) = 1
+                ParametersINI.CBButtonArray(CBB_INDX_TYP, g_Btn) = BtnTyp.Schedule
             ElseIf .rdoSetup.Checked Then
-                ParametersINI.CBButtonArray(13, g_Btn) = 4
+                ParametersINI.CBButtonArray(CBB_INDX_TYP, g_Btn) = BtnTyp.Setup
             ElseIf .rdoTextHyperlink.Checked Then
-                ParametersINI.CBButtonArray(13, g_Btn) = 0
+                ParametersINI.CBButtonArray(CBB_INDX_TYP, g_Btn) = BtnTyp.TextHyperlink
             ElseIf .rdoWebDialogs.Checked Then
-                ParametersINI.CBButtonArray(13, g_Btn) = 2
+                ParametersINI.CBButtonArray(CBB_INDX_TYP, g_Btn) = BtnTyp.WebDialogs
             End If
 
-            ParametersINI.CBButtonArray(19, g_Btn) = Trim(.txtLctn.Text)
+            ParametersINI.CBButtonArray(CBBIndxApntmntLctn, g_Btn) = Trim(.txtLctn.Text)
 
-            ParametersINI.CBButtonArray(0, g_Btn) = Trim(.txtCptn.Text)
-            ParametersINI.CBButtonArray(1, g_Btn) = Trim(.txtTltp.Text)
+            ParametersINI.CBButtonArray(CBB_INDX_CPTN, g_Btn) = Trim(.txtCptn.Text)
+            ParametersINI.CBButtonArray(CBB_INDX_TLTP, g_Btn) = Trim(.txtTltp.Text)
             'Define the Position
             Group = 0
             ' CheckState is 0 when unchecked and 1 when checked, so this rebuilds the mask read in
             ' onBtnsForm_Load. For example, with groups 1 and 3 checked it gives 1 Or 0 Or 4 = 5.
             Group = CShort(.GroupCheckBox1.CheckState) * 1 Or CShort(.GroupCheckBox2.CheckState) * 2 Or CShort(.GroupCheckBox3.CheckState) * 4
-            ParametersINI.CBButtonArray(12, g_Btn) = CStr(Group)
-            ParametersINI.CBButtonArray(18, g_Btn) = Trim(.txtPrtcpntCd.Text)
+            ParametersINI.CBButtonArray(CBB_INDX_SHW_BTN, g_Btn) = CStr(Group)
+            ParametersINI.CBButtonArray(CBBIndxPrtcpntCd, g_Btn) = Trim(.txtPrtcpntCd.Text)
 
-            ParametersINI.CBButtonArray(21, g_Btn) = CStr(.chkEdtCptnTltp.CheckState)
-            ParametersINI.CBButtonArray(20, g_Btn) = CStr(.chkSlctTyp.CheckState)
+            ParametersINI.CBButtonArray(CBBIndxEdtCptnTltp, g_Btn) = CStr(.chkEdtCptnTltp.CheckState)
+            ParametersINI.CBButtonArray(CBBIndxSlctTyp, g_Btn) = CStr(.chkSlctTyp.CheckState)
             ' Any style other than standard is stored as 1, and the admin loop below then makes
             ' that unique.
             If .optStyleStndrd.Checked = True Then
-                ParametersINI.CBButtonArray(23, g_Btn) = 0
+                ParametersINI.CBButtonArray(CBB_INDX_STYLE, g_Btn) = 0
             Else
-                ParametersINI.CBButtonArray(23, g_Btn) = 1
+                ParametersINI.CBButtonArray(CBB_INDX_STYLE, g_Btn) = 1
             End If
         End With
 
         ' The text rows are rewritten only for the type just saved. Types 3 and 4 leave rows 2 to
         ' 11 from any earlier type in place.
-        BtnType = ParametersINI.CBButtonArray(13, g_Btn)
+        BtnType = ParametersINI.CBButtonArray(CBB_INDX_TYP, g_Btn)
         Select Case BtnType
-            Case 0, 2
+            Case BtnTyp.TextHyperlink, BtnTyp.WebDialogs
                 With mdlCollabCustom.ofrmCstmzBtns
                     ' The display option check states are stored as their numeric CheckState
                     ' values.
-                    ParametersINI.CBButtonArray(14, g_Btn) = .BelowLogoCheckBox0.CheckState 'blow
-                    ParametersINI.CBButtonArray(15, g_Btn) = .FinePrintCheckBox0.CheckState 'smallprint 
+                    ParametersINI.CBButtonArray(CBB_INDX_L1_PSTN, g_Btn) = .BelowLogoCheckBox0.CheckState 'blow
+                    ParametersINI.CBButtonArray(CBB_INDX_L1_FNT_SZ, g_Btn) = .FinePrintCheckBox0.CheckState 'smallprint 
                     If .txtTHTxt0.SelectionLength <> 0 And .chkTHAdUrl0.CheckState = CheckState.Checked Then
 
-                        ParametersINI.CBButtonArray(2, g_Btn) = Trim(Left(.txtTHTxt0.Text, .txtTHTxt0.SelectionStart))
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_BFR, g_Btn) = Trim(Left(.txtTHTxt0.Text, .txtTHTxt0.SelectionStart))
 
-                        ParametersINI.CBButtonArray(5, g_Btn) = Trim(Mid(.txtTHTxt0.Text, .txtTHTxt0.SelectionStart + 1, .txtTHTxt0.SelectionLength)) 'Text selected to be a hyperlink 
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, g_Btn) = Trim(Mid(.txtTHTxt0.Text, .txtTHTxt0.SelectionStart + 1, .txtTHTxt0.SelectionLength)) 'Text selected to be a hyperlink 
 
-                        ParametersINI.CBButtonArray(6, g_Btn) = Trim(Mid(.txtTHTxt0.Text, .txtTHTxt0.SelectionStart + .txtTHTxt0.SelectionLength + 1, Len(.txtTHTxt0.Text))) 'Line 1 after gyperlink
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_AFTR, g_Btn) = Trim(Mid(.txtTHTxt0.Text, .txtTHTxt0.SelectionStart + .txtTHTxt0.SelectionLength + 1, Len(.txtTHTxt0.Text))) 'Line 1 after gyperlink
 
-                        ParametersINI.CBButtonArray(4, g_Btn) = .txtTHURL0.Text 'URL
-                        ParametersINI.CBButtonArray(3, g_Btn) = "1" 'flag for create url
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_URL_ADRS, g_Btn) = .txtTHURL0.Text 'URL
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_DO_URL, g_Btn) = "1" 'flag for create url
                     Else
                         ' Without a hyperlink, the whole line goes to row 2 and the link rows and
                         ' flag are cleared.
-                        ParametersINI.CBButtonArray(2, g_Btn) = Trim(.txtTHTxt0.Text)  'Line 1 of options for text & hyperlink
-                        ParametersINI.CBButtonArray(5, g_Btn) = ""
-                        ParametersINI.CBButtonArray(6, g_Btn) = ""
-                        ParametersINI.CBButtonArray(4, g_Btn) = ""
-                        ParametersINI.CBButtonArray(3, g_Btn) = "0" 'flag for create url
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_BFR, g_Btn) = Trim(.txtTHTxt0.Text)  'Line 1 of options for text & hyperlink
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, g_Btn) = ""
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_AFTR, g_Btn) = ""
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_URL_ADRS, g_Btn) = ""
+                        ParametersINI.CBButtonArray(CBB_INDX_L1_DO_URL, g_Btn) = "0" 'flag for create url
                     End If
-                    ParametersINI.CBButtonArray(16, g_Btn) = .BelowLogoCheckBox1.CheckState 'blow
-                    ParametersINI.CBButtonArray(17, g_Btn) = .FinePrintCheckBox1.CheckState 'smallprint
+                    ParametersINI.CBButtonArray(CBB_INDX_L2_PSTN, g_Btn) = .BelowLogoCheckBox1.CheckState 'blow
+                    ParametersINI.CBButtonArray(CBB_INDX_L2_FNT_SZ, g_Btn) = .FinePrintCheckBox1.CheckState 'smallprint
                     If .txtTHTxt1.SelectionLength <> 0 And .chkTHAdUrl1.CheckState = CheckState.Checked Then
 
-                        ParametersINI.CBButtonArray(7, g_Btn) = Trim(Left(.txtTHTxt1.Text, .txtTHTxt1.SelectionStart))
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_BFR, g_Btn) = Trim(Left(.txtTHTxt1.Text, .txtTHTxt1.SelectionStart))
 
-                        ParametersINI.CBButtonArray(10, g_Btn) = Trim(Mid(.txtTHTxt1.Text, .txtTHTxt1.SelectionStart + 1, .txtTHTxt1.SelectionLength))
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, g_Btn) = Trim(Mid(.txtTHTxt1.Text, .txtTHTxt1.SelectionStart + 1, .txtTHTxt1.SelectionLength))
 
-                        ParametersINI.CBButtonArray(11, g_Btn) = Trim(Mid(.txtTHTxt1.Text, .txtTHTxt1.SelectionStart + .txtTHTxt1.SelectionLength + 1, Len(.txtTHTxt1.Text)))
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_AFTR, g_Btn) = Trim(Mid(.txtTHTxt1.Text, .txtTHTxt1.SelectionStart + .txtTHTxt1.SelectionLength + 1, Len(.txtTHTxt1.Text)))
 
-                        ParametersINI.CBButtonArray(9, g_Btn) = .txtTHURL1.Text
-                        ParametersINI.CBButtonArray(8, g_Btn) = "1" 'flag for create url
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_URL_ADRS, g_Btn) = .txtTHURL1.Text
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_DO_URL, g_Btn) = "1" 'flag for create url
                     Else
-                        ParametersINI.CBButtonArray(7, g_Btn) = Trim(.txtTHTxt1.Text)
-                        ParametersINI.CBButtonArray(10, g_Btn) = ""
-                        ParametersINI.CBButtonArray(11, g_Btn) = ""
-                        ParametersINI.CBButtonArray(9, g_Btn) = ""
-                        ParametersINI.CBButtonArray(8, g_Btn) = "0" 'flag for create url
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_BFR, g_Btn) = Trim(.txtTHTxt1.Text)
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, g_Btn) = ""
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_AFTR, g_Btn) = ""
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_URL_ADRS, g_Btn) = ""
+                        ParametersINI.CBButtonArray(CBB_INDX_L2_DO_URL, g_Btn) = "0" 'flag for create url
                     End If
 
-                    ParametersINI.CBButtonArray(22, g_Btn) = ""
+                    ParametersINI.CBButtonArray(CBBIndxCspCstmID, g_Btn) = ""
 
                 End With
 
-            Case 1 'Schedule
+            Case BtnTyp.Schedule 'Schedule
                 With mdlCollabCustom.ofrmCstmzBtns
                     ' Spaces before each line break are removed. The loop repeats because one
                     ' Replace pass strips only one space per break, so "Mon" followed by three
@@ -698,25 +698,25 @@ Module mdlOnCstmzBtns
                         s = Replace(s, " " & vbCrLf, vbCrLf)
                     Loop
 
-                    ParametersINI.CBButtonArray(2, g_Btn) = s 'Schedule Text
-                    ParametersINI.CBButtonArray(5, g_Btn) = ""
-                    ParametersINI.CBButtonArray(6, g_Btn) = ""
-                    ParametersINI.CBButtonArray(4, g_Btn) = "" 'URL
-                    ParametersINI.CBButtonArray(3, g_Btn) = "0" 'flag for create url
-                    ParametersINI.CBButtonArray(7, g_Btn) = ""
-                    ParametersINI.CBButtonArray(10, g_Btn) = ""
-                    ParametersINI.CBButtonArray(11, g_Btn) = ""
-                    ParametersINI.CBButtonArray(9, g_Btn) = ""
-                    ParametersINI.CBButtonArray(8, g_Btn) = "0" 'flag for create url
-                    ParametersINI.CBButtonArray(22, g_Btn) = "" 'CSP Defined Button ID
+                    ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_BFR, g_Btn) = s 'Schedule Text
+                    ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, g_Btn) = ""
+                    ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_AFTR, g_Btn) = ""
+                    ParametersINI.CBButtonArray(CBB_INDX_L1_URL_ADRS, g_Btn) = "" 'URL
+                    ParametersINI.CBButtonArray(CBB_INDX_L1_DO_URL, g_Btn) = "0" 'flag for create url
+                    ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_BFR, g_Btn) = ""
+                    ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, g_Btn) = ""
+                    ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_AFTR, g_Btn) = ""
+                    ParametersINI.CBButtonArray(CBB_INDX_L2_URL_ADRS, g_Btn) = ""
+                    ParametersINI.CBButtonArray(CBB_INDX_L2_DO_URL, g_Btn) = "0" 'flag for create url
+                    ParametersINI.CBButtonArray(CBBIndxCspCstmID, g_Btn) = "" 'CSP Defined Button ID
                 End With
 
-            Case 3
+            Case BtnTyp.CSP
                 ' A CSP defined button stores only its ID, and the other rows are left as they
                 ' were.
-                ParametersINI.CBButtonArray(22, g_Btn) = Trim(mdlCollabCustom.ofrmCstmzBtns.txtCspBtnID.Text) 'CSP Defined Button ID
+                ParametersINI.CBButtonArray(CBBIndxCspCstmID, g_Btn) = Trim(mdlCollabCustom.ofrmCstmzBtns.txtCspBtnID.Text) 'CSP Defined Button ID
 
-            Case 4
+            Case BtnTyp.Setup
                 With mdlCollabCustom.ofrmCstmzBtns
 
                     ' *************************************************************************************************************
@@ -771,27 +771,27 @@ Module mdlOnCstmzBtns
         ' Only one of buttons 0 to 4 may carry the admin style. Saving one as admin records it in
         ' g_AdminBtnIndx and resets row 23 on every other column. For example, saving button 2 as
         ' admin while button 4 holds 1 sets button 4 back to 0.
-        If ParametersINI.CBButtonArray(23, g_Btn) = 1 Then
+        If ParametersINI.CBButtonArray(CBB_INDX_STYLE, g_Btn) = BtnStyle.Profile Then
             g_AdminBtnIndx = g_Btn
-            For Indx = 0 To 4 'Remove admin button from any other custom buttons
-                If ParametersINI.CBButtonArray(23, Indx) = 1 AndAlso g_Btn <> Indx Then
-                    ParametersINI.CBButtonArray(23, Indx) = 0
+            For Indx = 0 To g_MAX_BTN_INDX 'Remove admin button from any other custom buttons
+                If ParametersINI.CBButtonArray(CBB_INDX_STYLE, Indx) = BtnStyle.Profile AndAlso g_Btn <> Indx Then
+                    ParametersINI.CBButtonArray(CBB_INDX_STYLE, Indx) = BtnStyle.Standard
                 End If
             Next Indx
         End If
 
         ' This encoding runs last so it covers text from every branch, including schedule text
         ' typed with Enter. The loading paths turn the markers back into line breaks.
-        ParametersINI.CBButtonArray(2, g_Btn) = Replace(ParametersINI.CBButtonArray(2, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(5, g_Btn) = Replace(ParametersINI.CBButtonArray(5, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(6, g_Btn) = Replace(ParametersINI.CBButtonArray(6, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(4, g_Btn) = Replace(ParametersINI.CBButtonArray(4, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(3, g_Btn) = Replace(ParametersINI.CBButtonArray(3, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(7, g_Btn) = Replace(ParametersINI.CBButtonArray(7, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(10, g_Btn) = Replace(ParametersINI.CBButtonArray(10, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(11, g_Btn) = Replace(ParametersINI.CBButtonArray(11, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(9, g_Btn) = Replace(ParametersINI.CBButtonArray(9, g_Btn), vbCrLf, "#NewLine#")
-        ParametersINI.CBButtonArray(8, g_Btn) = Replace(ParametersINI.CBButtonArray(8, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_BFR, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_BFR, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_TO_DSPLY, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_AFTR, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L1_TXT_AFTR, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L1_URL_ADRS, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L1_URL_ADRS, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L1_DO_URL, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L1_DO_URL, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_BFR, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_BFR, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_TO_DSPLY, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_AFTR, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L2_TXT_AFTR, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L2_URL_ADRS, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L2_URL_ADRS, g_Btn), vbCrLf, "#NewLine#")
+        ParametersINI.CBButtonArray(CBB_INDX_L2_DO_URL, g_Btn) = Replace(ParametersINI.CBButtonArray(CBB_INDX_L2_DO_URL, g_Btn), vbCrLf, "#NewLine#")
 
     End Sub
     Private Sub ToBtnTxtFld(ByRef ofrmCstmzBtns As frmCstmzBtns, ByVal FldIndx As Integer, ByVal IndxTxtBfr As Integer, ByVal IndxTxtTDsply As Integer, ByVal IndxTxtAftr As Integer, ByVal IndxURLAdrs As Integer, ByRef IndxDoUrl As Integer)
@@ -901,20 +901,13 @@ Module mdlOnCstmzBtns
     Public Function onWDCmdOk_Click() As Boolean
         ' Stores the three service settings exactly as typed, with no checks, then writes the
         ' parameters. Returns True only if UpdateData succeeds.
-        Dim BrndNm As String
-        Dim SrvcPrvdr As String
-        Dim HstNm As String
         With ofrmCstmzWD
-            BrndNm = .txtBrndNm.Text
-            SrvcPrvdr = .txtSrvcPrvdr.Text
-            HstNm = .txtHstNm.Text
-
             ' *************************************************************************************************************
             ' Store the parameters associated with Web Dialogs
             ' *************************************************************************************************************
-            Call Parameters.SetPrmtr("BrndNm", BrndNm)
-            Call Parameters.SetPrmtr("SrvcPrvdr", SrvcPrvdr)
-            Call Parameters.SetPrmtr("HstNm", HstNm)
+            Call Parameters.SetPrmtr("BrndNm", .txtBrndNm.Text)
+            Call Parameters.SetPrmtr("SrvcPrvdr", .txtSrvcPrvdr.Text)
+            Call Parameters.SetPrmtr("HstNm", .txtHstNm.Text)
 
 
             ' The save and messages match onBtnsOK_Click, but the parameters are not read again

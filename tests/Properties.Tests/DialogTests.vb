@@ -31,8 +31,8 @@ Public Class DialogTests
 
     ''' <summary>Reads the settings file again, as the next start of the program does.</summary>
     Private Shared Sub Reread()
-        ReDim ParametersINI.PrmtrArray(2, 125)
-        ReDim ParametersINI.CBButtonArray(23, 4)
+        ReDim ParametersINI.PrmtrArray(ParametersINI.PrmIndxMemo, ParametersINI.g_MxmPrmtr)
+        ReDim ParametersINI.CBButtonArray(ParametersINI.g_MAX_BTN_PRMTRS, ParametersINI.g_MAX_BTN_INDX)
         Assert.True(ParametersINI.ReadData())
         Parameters.DeCryptButtons()
         Parameters.DeCryptPrmtrs()

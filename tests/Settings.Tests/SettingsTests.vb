@@ -14,8 +14,8 @@ Public Class SettingsTests
     End Sub
 
     Private Sub ReadDecrypted()
-        ReDim ParametersINI.PrmtrArray(2, 125)
-        ReDim ParametersINI.CBButtonArray(23, 4)
+        ReDim ParametersINI.PrmtrArray(ParametersINI.PrmIndxMemo, ParametersINI.g_MxmPrmtr)
+        ReDim ParametersINI.CBButtonArray(ParametersINI.g_MAX_BTN_PRMTRS, ParametersINI.g_MAX_BTN_INDX)
         Assert.True(ParametersINI.ReadData())
         Parameters.DeCryptButtons()
         Parameters.DeCryptPrmtrs()
@@ -27,7 +27,7 @@ Public Class SettingsTests
         Assert.Equal("RENRAVEL Technologies, Inc.", Parameters.GetPrmtr("CSPName"))
         Assert.Equal("CSPLogo.png", Parameters.GetPrmtr("Logo"))
         Assert.Equal("Use Cookies", ParametersINI.PrmtrArray(ParametersINI.PrmIndxNm, 125))
-        For intBtn As Integer = 0 To 4
+        For intBtn As Integer = 0 To ParametersINI.g_MAX_BTN_INDX
             Assert.Equal(CStr(intBtn), ParametersINI.CBButtonArray(ParametersINI.CBB_INDX_TYP, intBtn))
         Next
     End Sub
