@@ -264,7 +264,6 @@ Module ModOL2003
         Dim oAttachments As Outlk.Attachments
         Dim oAttachment As Outlk.Attachment = Nothing
         Dim oPA As Outlk.PropertyAccessor
-        Dim doc As Object = Nothing
         Dim LogoAdded As Boolean = False
 
         ' These are separate from EditTextBody's arrays and hold the HTML built for each button's
@@ -471,7 +470,6 @@ Module ModOL2003
         ' Clearing the COM references lets Outlook objects be released.
         oPA = Nothing
         oAttachment = Nothing
-        doc = Nothing
 
         'Remember the button text of this session so that it can be replaced on the next click.
         BodyTxt1(BtnIndx) = StrtHTML1

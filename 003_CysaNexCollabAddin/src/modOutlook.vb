@@ -103,20 +103,18 @@ Partial Module modOutlook
     Public Function GetRibbonXML(ByVal RbnID As String) As String
         Const StrtCstmTbLbl As String = "CstmTbLbl"
         Dim strXML As String = ""
-        Dim strCstmEmlTb As String = "", strCstmAptTb As String = "", strCstmExplrTb As String = ""
+        Dim strCstmExplrTb As String = ""
         Dim strEmlHmGrp As String = String.Empty, strEmlCstmGrp As String = String.Empty
         Dim strAptHmGrp As String = String.Empty, strAptCstmGrp As String = String.Empty
-        Dim strInbxHmGrp As String = String.Empty, strInbxCstmGrp As String = String.Empty
-        Dim strClndrHmGrp As String = String.Empty, strClndrCstmGrp As String = String.Empty
+        Dim strInbxHmGrp As String = String.Empty
+        Dim strClndrHmGrp As String = String.Empty
         Dim strEmlHmTb As String = String.Empty, strEmlCstmTb As String = String.Empty
         Dim strAptHmTb As String = String.Empty, strAptCstmTb As String = String.Empty
         Dim strInbxHmTb As String = String.Empty, strClndrHmTb As String = String.Empty
-        Dim strClndrCstmTb As String = String.Empty, strExplrCstmTb As String = String.Empty
-        Dim strBckStgMn As String = String.Empty
-        Dim strBckStgOtlk As String = String.Empty, strRbnExplr As String = "", strTab As String = ""
+        Dim strExplrCstmTb As String = String.Empty
+        Dim strBckStgOtlk As String = String.Empty, strTab As String = ""
         Dim strTmpRbn As String = "", strGetTabGrp As String = ""
-        Dim strGrpId As String = ""
-        Dim strTmpGrpXml As String = "", strOptnCptn As String = "", strCstmTbLbl As String = ""
+        Dim strOptnCptn As String = "", strCstmTbLbl As String = ""
         Dim strAutoScale As String, strOLNM As String
         'Custom[Item] file should replace standard when an instance of Outlook item found
         ' This esures that only one Item of that type appears in explorer
@@ -933,7 +931,7 @@ L0:     ReleaseComObject(ThisDoc)
     ''' source object is Nothing are left in the text.
     ''' </summary>
     Public Function RplcVrbls(ByVal Txt As String, ByVal Frmt As String) As String
-        Dim tmp As String = "", i As Integer, m As Integer, s As Integer
+        Dim i As Integer, m As Integer, s As Integer
         Dim Tm1 As String, Tm2 As String, DrTxt As String
         If g_objWD IsNot Nothing Then
             With g_objWD
