@@ -33,16 +33,19 @@ Friend Class frmMain
     Private Sub cmdCB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCB.Click
         mdlCollabCustom.ofrmCstmzCB = New CommandBarForm()
         mdlCollabCustom.ofrmCstmzCB.ShowDialog()
+        mdlCollabCustom.ofrmCstmzCB.Dispose()
 	End Sub
 	
     Private Sub cmdChngLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChngLogo.Click
         mdlCollabCustom.ofrmCstmzLogo = New LogoForm()
         mdlCollabCustom.ofrmCstmzLogo.ShowDialog()
+        mdlCollabCustom.ofrmCstmzLogo.Dispose()
 	End Sub
 	
     Private Sub cmdChngMsg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChngMsg.Click
         mdlCollabCustom.ofrmCstmzMsg = New MessageForm()
         mdlCollabCustom.ofrmCstmzMsg.ShowDialog()
+        mdlCollabCustom.ofrmCstmzMsg.Dispose()
 	End Sub
 	
     Private Sub cmdDone_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDone.Click
@@ -70,16 +73,19 @@ Friend Class frmMain
     Private Sub cmdLcns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLcns.Click
         mdlCollabCustom.ofrmCstmzLcns = New LicenseForm()
         mdlCollabCustom.ofrmCstmzLcns.ShowDialog()
+        mdlCollabCustom.ofrmCstmzLcns.Dispose()
 	End Sub
 	
     Private Sub cmdChngURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChngURL.Click
         mdlCollabCustom.ofrmCstmzUrl = New UrlForm()
         mdlCollabCustom.ofrmCstmzUrl.ShowDialog()
+        mdlCollabCustom.ofrmCstmzUrl.Dispose()
 	End Sub
 	
     Private Sub cmdChngMsclns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChngMsclns.Click
         mdlCollabCustom.ofrmCstmzST = New SeparatorTextForm()
         mdlCollabCustom.ofrmCstmzST.ShowDialog()
+        mdlCollabCustom.ofrmCstmzST.Dispose()
 	End Sub
 	
     ''' <summary>
@@ -210,6 +216,7 @@ Friend Class frmMain
     Private Sub btnGlblStngs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGlblStngs.Click
         mdlCollabCustom.ofrmCstmzGlblBtnVlus = New GlobalButtonValuesForm()
         mdlCollabCustom.ofrmCstmzGlblBtnVlus.ShowDialog()
+        mdlCollabCustom.ofrmCstmzGlblBtnVlus.Dispose()
 
     End Sub
 End Class

@@ -893,6 +893,7 @@ Module mdlOnCstmzBtns
 
         ofrmCstmzWD = New frmCstmzWD
         ofrmCstmzWD.ShowDialog()
+        ofrmCstmzWD.Dispose()
 
     End Sub
     ''' <summary>
